@@ -197,8 +197,8 @@ Public Class ProgramExecution
         strEnvironment = Replace(strEnvironment, strCurrentDirectory, "")
         'Truncate leading backslash
         strEnvironment = Mid(strEnvironment, 2)
-        'Truncate everything past the trailing backslash
-        strEnvironment = Mid(strEnvironment, 1, InStr(strEnvironment, "\") - 1)
+        'Truncate everything past the trailing backslash (or slash, where the path has those)
+        strEnvironment = Mid(strEnvironment, 1, InStr(Replace(strEnvironment, "/", "\"), "\") - 1)
      Catch ex As Exception
         Err.Raise(-1, "int_Util_03.ProgramExecution.GetRuntimeEnvironment", "Unable to determine environment: " & ex.Message)
 

@@ -489,4 +489,58 @@ Namespace InternalResourceSr
 
     End Class
 
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.ServiceModel", "4.0.0.0"), _
+     System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Advanced), _
+     MessageContract(IsWrapped:=False)> _
+    Public Class ProcessMessageRequestMessage
+
+        <MessageBodyMember(Namespace:="http://www.records.example/InternalResource", Order:=0)> _
+        Public RequestMessage As System.String
+
+    End Class
+
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.ServiceModel", "4.0.0.0"), _
+     System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Advanced), _
+     MessageContract(IsWrapped:=False)> _
+    Public Class ProcessMessageResponseMessage
+
+        <MessageBodyMember(Namespace:="http://www.records.example/InternalResource", Order:=0)> _
+        Public ResponseMessage As System.String
+
+    End Class
+
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.ServiceModel", "4.0.0.0"), _
+     System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Advanced), _
+     MessageContract(WrapperName:="PutFileResponse", WrapperNamespace:="http://www.services.example/InternalResource", IsWrapped:=True)> _
+    Public Class PutFileResponse
+
+    End Class
+
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.ServiceModel", "4.0.0.0"), _
+     System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Advanced), _
+     MessageContract(WrapperName:="CreateFolderResponse", WrapperNamespace:="http://www.services.example/InternalResource", IsWrapped:=True)> _
+    Public Class CreateFolderResponse
+
+    End Class
+
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.ServiceModel", "4.0.0.0"), _
+     System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Advanced), _
+     MessageContract(WrapperName:="DeleteFolderResponse", WrapperNamespace:="http://www.services.example/InternalResource", IsWrapped:=True)> _
+    Public Class DeleteFolderResponse
+
+    End Class
+
+    <System.Diagnostics.DebuggerStepThrough(), _
+     System.CodeDom.Compiler.GeneratedCode("System.ServiceModel", "4.0.0.0"), _
+     System.ComponentModel.EditorBrowsable(System.ComponentModel.EditorBrowsableState.Advanced), _
+     MessageContract(WrapperName:="DeleteFileResponse", WrapperNamespace:="http://www.services.example/InternalResource", IsWrapped:=True)> _
+    Public Class DeleteFileResponse
+
+    End Class
+
 End Namespace

@@ -7,7 +7,7 @@ Namespace InternalResourceSr
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
      System.ServiceModel.ServiceContractAttribute([Namespace]:="http://Fenlevel.Integration.Utility.Library.v3/"),  _
      System.ServiceModel.XmlSerializerFormatAttribute()>  _
-    Public Interface IInternalResourceService
+    Public Interface IInternalResourceServiceV3
         
         <System.ServiceModel.OperationContractAttribute(Action:="http://Fenlevel.Integration.Utility.Library.v3/IInternalResourceService/ProcessMessage", ReplyAction:="http://Fenlevel.Integration.Utility.Library.v3/IInternalResourceService/ProcessMessageRespons"& _ 
             "e")>  _
@@ -215,6 +215,32 @@ Namespace InternalResourceSr
                 If (Me.booleanValueField.Equals(value) <> True) Then
                     Me.booleanValueField = value
                     Me.OnPropertyChanged("BooleanValue")
+                End If
+            End Set
+        End Property
+    End Class
+    
+    '''<summary>
+    '''The response of the operations that answer with an XML document. ResponseXml is the root
+    '''element of that document.
+    '''</summary>
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.1"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://Fenlevel.Integration.Utility.Library.v4/messages/winsvc-response")>  _
+    Partial Public Class XmlResponseMessage
+         Inherits ResponseMessage
+        
+        Private responseXmlField As System.Xml.XmlElement
+        
+        <System.Xml.Serialization.XmlElementAttribute(Order:=0)>  _
+        Public Property ResponseXml() As System.Xml.XmlElement
+            Get
+                Return Me.responseXmlField
+            End Get
+            Set
+                If (Object.ReferenceEquals(Me.responseXmlField, value) <> True) Then
+                    Me.responseXmlField = value
+                    Me.OnPropertyChanged("ResponseXml")
                 End If
             End Set
         End Property
