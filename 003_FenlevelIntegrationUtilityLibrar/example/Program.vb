@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Xml
+Imports IBM.WMQ
 
 ''' <summary>
 ''' Short example of the utility library. Run from its run folder (run/DEVE/Bin), with
@@ -8,7 +9,8 @@ Imports System.Xml
 Module Program
     Function Main(ByVal astrArgs() As String) As Integer
         If astrArgs.Length = 0 Then
-            Console.WriteLine("jobs: env | age BIRTHDATE [ASOF] | encrypt TEXT KEY | decrypt TEXT KEY | removeemptytags FILE.xml")
+            Console.WriteLine("jobs: env | age BIRTHDATE [ASOF] | encrypt TEXT KEY | decrypt TEXT KEY | removeemptytags FILE.xml" &
+                              " | msgid TEXT | mqput QUEUE BODY [PRIORITY] | mqrequest BODY WAITSECONDS [noresponder] | translog INPUTFIELDS FIELD RESULT")
             Return 2
         End If
         Select Case astrArgs(0).ToLower()
@@ -31,10 +33,56 @@ Module Program
                 Dim lobjDoc As New XmlDocument
                 lobjDoc.Load(astrArgs(1))
                 Console.WriteLine(Xml.RemoveEmptyTags(lobjDoc).OuterXml)
+            Case "msgid"
+                Dim lstrHex As String = MqSeries.ConvertMessageIDToString(astrArgs(1))
+                Dim lbytId() As Byte = MqSeries.ConvertStringToMessageID(lstrHex)
+                Console.WriteLine(lstrHex & " = bytes " & String.Join(",", lbytId) & " = " & MqSeries.ConvertMessageIDToString(lbytId))
+            Case "mqput"
+                If astrArgs.Length > 3 Then
+                    MqSeries.PutMessage(ProgramExecution.GetDefaultQueueManagerName(), astrArgs(1), astrArgs(2), True, False, CInt(astrArgs(3)), "EXAMPLE", "", "", False, "CAFE")
+                Else
+                    MqSeries.PutMessage(ProgramExecution.GetDefaultQueueManagerName(), astrArgs(1), astrArgs(2), False, False, "EXAMPLE")
+                End If
+                ShowMessage(TakeMessage(astrArgs(1), 0))
+            Case "mqrequest"
+                ' The responder stands for the program that serves the request queue.
+                If astrArgs.Length < 4 Then
+                    Dim lobjResponder As New Threading.Thread(
+                        Sub()
+                            Dim lobjRequest As MQMessage = TakeMessage("EXAMPLE.REQUEST", 30000)
+                            Console.Write("responder got: ")
+                            ShowMessage(lobjRequest)
+                            MqSeries.PutMessage(lobjRequest.ReplyToQueueManagerName, lobjRequest.ReplyToQueueName, "reply to " & astrArgs(1), False, True, "", "", "", False, MqSeries.ConvertMessageIDToString(lobjRequest.MessageId))
+                        End Sub)
+                    lobjResponder.Start()
+                End If
+                Console.WriteLine(MqSeries.PerformRequestReply(ProgramExecution.GetDefaultQueueManagerName(), "EXAMPLE.REQUEST", "EXAMPLE.REPLY", astrArgs(1), CInt(astrArgs(2)), 60, "EXAMPLE"))
+            Case "translog"
+                Dim lobjLog As New TransactionLog("EXAMPLE", "Example", "Lookup", Now, Environment.UserName, "Console", "", "", astrArgs(1))
+                Console.WriteLine(astrArgs(2) & " = " & lobjLog.GetInputField(astrArgs(2)))
+                lobjLog.Post("Done", Now, astrArgs(3))
+                ShowMessage(TakeMessage("UTIL_TRANSACTION_LOG_POST", 0))
             Case Else
                 Console.WriteLine("unknown job: " & astrArgs(0))
                 Return 2
         End Select
         Return 0
     End Function
+
+    ''' <summary>
+    ''' Takes the next message from a queue of the default queue manager, waiting up to aintWaitMs.
+    ''' </summary>
+    Private Function TakeMessage(ByVal astrQueueName As String, ByVal aintWaitMs As Integer) As MQMessage
+        Dim lobjQueue As MQQueue = New MQQueueManager(ProgramExecution.GetDefaultQueueManagerName()).AccessQueue(astrQueueName, MQC.MQOO_INPUT_SHARED)
+        Dim lobjMessage As New MQMessage
+        lobjQueue.Get(lobjMessage, New MQGetMessageOptions With {.Options = MQC.MQGMO_WAIT, .WaitInterval = aintWaitMs})
+        Return lobjMessage
+    End Function
+
+    Private Sub ShowMessage(ByVal aobjMessage As MQMessage)
+        Console.WriteLine("type " & aobjMessage.MessageType & ", format '" & aobjMessage.Format & "', priority " & aobjMessage.Priority &
+                          ", persistence " & aobjMessage.Persistence & ", expiry " & aobjMessage.Expiry & ", identity '" & aobjMessage.ApplicationIdData &
+                          "', correlation " & MqSeries.ConvertMessageIDToString(aobjMessage.CorrelationId) & ", reply to '" & aobjMessage.ReplyToQueueName & "'")
+        Console.WriteLine(aobjMessage.ReadString(aobjMessage.DataLength))
+    End Sub
 End Module
