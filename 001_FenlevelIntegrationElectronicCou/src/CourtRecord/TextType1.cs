@@ -2,7 +2,6 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord {
     using System.Xml.Serialization;
     
     
-    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
     [System.SerializableAttribute()]
     [System.Xml.Serialization.XmlIncludeAttribute(typeof(TelephoneType))]
     [System.Xml.Serialization.XmlIncludeAttribute(typeof(PostalZoneType))]

@@ -1,0 +1,166 @@
+// Stand-in for the court's e-filing web services (FilingReview and CourtRecord, ECF 4.0, SOAP 1.1 over
+// HTTP). A small HttpListener program on 127.0.0.1: it reads each request by element local names and
+// writes the reply that the generated clients' message contracts expect, answering from CourtState.
+// It prints one line per call with what it did.
+using System;
+using System.Collections.Generic;
+using System.Configuration;
+using System.IO;
+using System.Linq;
+using System.Net;
+using System.Text;
+using System.Xml.Linq;
+
+namespace CourtFilingService
+{
+    public class CourtFilingServer
+    {
+        static readonly XNamespace Soap = "http://schemas.xmlsoap.org/soap/envelope/";
+        static readonly XNamespace Court = "http://www.courts.state.mn.us/IS/02";
+        static readonly XNamespace Ecf = "urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:CommonTypes-4.0";
+        static readonly XNamespace Nc = "http://niem.gov/niem/niem-core/2.0";
+
+        /// <summary>Carries out one call: reads the message and the FilingUser header, adds the reply's
+        /// elements after its Error and returns what it did; a refusal is thrown as CourtError.</summary>
+        delegate string Operation(XElement message, XElement user, List<XElement> reply);
+
+        readonly HttpListener listener = new HttpListener();
+        readonly CourtState state;
+        // Wrapper element of each request, with the reply's message element and the operation.
+        readonly Dictionary<string, Tuple<string, Operation>> operations;
+
+        public CourtFilingServer(int port, string seedPath)
+        {
+            state = CourtState.Load(seedPath);
+            operations = new Dictionary<string, Tuple<string, Operation>>
+            {
+                { "ECFAuthenticateUser", Tuple.Create("UserAuthenticationResponseMessage", (Operation)AuthenticateUser) },
+                { "ECFDetachServiceContact", Tuple.Create("DetachServiceContactResponseMessage", (Operation)DetachServiceContact) },
+                { "ECFAttachServiceContact", Tuple.Create("AttachServiceContactResponseMessage", (Operation)AttachServiceContact) },
+            };
+            listener.Prefixes.Add("http://127.0.0.1:" + port + "/");
+            listener.Start();
+        }
+
+        static void Main(string[] args)
+        {
+            int port = int.Parse(ConfigurationManager.AppSettings["Port"]);
+            string seedPath = args.Length > 0 ? args[0] : Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings["SeedData"]);
+            CourtFilingServer server = new CourtFilingServer(port, seedPath);
+            Console.WriteLine("Court filing service stand-in on http://127.0.0.1:" + port + "/, seeded from " + seedPath);
+            server.Run();
+        }
+
+        /// <summary>Answers requests one at a time, for as long as the process runs.</summary>
+        public void Run()
+        {
+            while (true)
+            {
+                HttpListenerContext context = listener.GetContext();
+                XElement body;
+                try
+                {
+                    body = Answer(XElement.Load(context.Request.InputStream));
+                    context.Response.StatusCode = 200;
+                }
+                catch (Exception e)
+                {
+                    Console.WriteLine("Fault: " + e.Message);
+                    body = new XElement(Soap + "Fault", new XElement("faultcode", "s:Client"), new XElement("faultstring", e.Message));
+                    context.Response.StatusCode = 500;
+                }
+                XElement envelope = new XElement(Soap + "Envelope", new XAttribute(XNamespace.Xmlns + "s", Soap), new XElement(Soap + "Body", body));
+                byte[] bytes = new UTF8Encoding(false).GetBytes(envelope.ToString(SaveOptions.DisableFormatting));
+                context.Response.ContentType = "text/xml; charset=utf-8";
+                context.Response.OutputStream.Write(bytes, 0, bytes.Length);
+                context.Response.Close();
+            }
+        }
+
+        XElement Answer(XElement envelope)
+        {
+            XElement request = envelope.Element(Soap + "Body").Elements().First();
+            Tuple<string, Operation> operation;
+            if (!operations.TryGetValue(request.Name.LocalName, out operation))
+            {
+                throw new NotSupportedException(request.Name.LocalName + " is not answered by this stand-in");
+            }
+            XElement user = envelope.Descendants().FirstOrDefault(e => e.Name.LocalName == "FilingUser");
+            List<XElement> reply = new List<XElement>();
+            XElement error;
+            string done;
+            try
+            {
+                done = operation.Item2(request.Elements().First(), user, reply);
+                error = Error(CourtState.NoError, "No Error");
+            }
+            catch (CourtError e)
+            {
+                done = "refused: " + e.Message;
+                error = Error(e.Code, e.Message);
+                reply.Clear();
+            }
+            Console.WriteLine(request.Name.LocalName.Substring(3) + " " + done);
+            return new XElement(Court + (request.Name.LocalName + "Response"), new XElement(Court + operation.Item1, error, reply));
+        }
+
+        static XElement Error(string code, string text)
+        {
+            return new XElement(Ecf + "Error", new XElement(Ecf + "ErrorCode", code), new XElement(Ecf + "ErrorText", text));
+        }
+
+        /// <summary>Value of the element reached from <paramref name="element"/> by these child local names, or null.</summary>
+        static string Text(XElement element, params string[] path)
+        {
+            foreach (string name in path)
+            {
+                element = element == null ? null : element.Elements().FirstOrDefault(e => e.Name.LocalName == name);
+            }
+            return element == null ? null : element.Value;
+        }
+
+        /// <summary>A member of the FilingUser header. The Mono client writes the header in DataContract
+        /// form, naming the backing fields (usernameField); other clients name the members (Username).</summary>
+        static string UserField(XElement user, string name)
+        {
+            return user == null ? null : user.Elements()
+                .Where(e => string.Equals(e.Name.LocalName, name, StringComparison.OrdinalIgnoreCase) || string.Equals(e.Name.LocalName, name + "Field", StringComparison.OrdinalIgnoreCase))
+                .Select(e => e.Value).FirstOrDefault();
+        }
+
+        void CheckUser(XElement user)
+        {
+            state.CheckUser(UserField(user, "Username"), UserField(user, "Password"), UserField(user, "PasswordHash"));
+        }
+
+        string Contacts(string trackingID)
+        {
+            return " (service contacts now: " + string.Join(", ", state.FindCase(trackingID).ServiceContacts.Select(c => c.ID)) + ")";
+        }
+
+        string AuthenticateUser(XElement message, XElement user, List<XElement> reply)
+        {
+            string username = UserField(user, "Username");
+            state.CheckUser(username, UserField(user, "Password"), null);
+            reply.Add(new XElement(Court + "PersonOtherIdentification", new XElement(Nc + "IdentificationID", CourtState.Hash(state.Passwords[username]))));
+            return username + " signed in";
+        }
+
+        string DetachServiceContact(XElement message, XElement user, List<XElement> reply)
+        {
+            CheckUser(user);
+            string trackingID = Text(message, "CaseTrackingID"), contactID = Text(message, "ServiceRecipientID", "IdentificationID");
+            state.Detach(trackingID, contactID);
+            return contactID + " detached from case " + trackingID + Contacts(trackingID);
+        }
+
+        string AttachServiceContact(XElement message, XElement user, List<XElement> reply)
+        {
+            CheckUser(user);
+            string trackingID = Text(message, "CaseTrackingID"), contactID = Text(message, "ServiceRecipientID", "IdentificationID");
+            string associationCode = Text(message, "PersonOtherIdentification", "IdentificationID");
+            state.Attach(trackingID, contactID, associationCode);
+            return contactID + " (" + associationCode + ") attached to case " + trackingID + Contacts(trackingID);
+        }
+    }
+}

@@ -1,0 +1,113 @@
+// Stand-in for the court's e-filing web services (FilingReview and CourtRecord, ECF 4.0): the court's
+// state, seeded from SeedData.xml and changed by the calls. Not the court's system: a small working
+// replacement so that the sample programs can run on this machine.
+using System;
+using System.Collections.Generic;
+using System.Security.Cryptography;
+using System.Text;
+using System.Xml.Linq;
+
+namespace CourtFilingService
+{
+    /// <summary>A refusal that the reply carries as an ECF Error with this code.</summary>
+    public class CourtError : Exception
+    {
+        public readonly string Code;
+
+        public CourtError(string code, string message) : base(message)
+        {
+            Code = code;
+        }
+    }
+
+    /// <summary>A contact served on a case, named by its identifier (the e-mail address).</summary>
+    public class ServiceContact
+    {
+        public string ID;
+        public string AssociationCode;
+    }
+
+    /// <summary>A court case and the contacts served on it.</summary>
+    public class Case
+    {
+        public string TrackingID;
+        public readonly List<ServiceContact> ServiceContacts = new List<ServiceContact>();
+    }
+
+    /// <summary>Filing users with their passwords, and cases by tracking id.</summary>
+    public class CourtState
+    {
+        public const string NoError = "0", BadCredentials = "1", UnknownCase = "2", NotOnCase = "3", AlreadyOnCase = "4";
+
+        public readonly Dictionary<string, string> Passwords = new Dictionary<string, string>();
+        public readonly Dictionary<string, Case> Cases = new Dictionary<string, Case>();
+
+        public static CourtState Load(string path)
+        {
+            XElement root = XElement.Load(path);
+            CourtState state = new CourtState();
+            foreach (XElement user in root.Elements("FilingUser"))
+            {
+                state.Passwords[(string)user.Attribute("Username")] = (string)user.Attribute("Password");
+            }
+            foreach (XElement element in root.Elements("Case"))
+            {
+                Case courtCase = new Case { TrackingID = (string)element.Attribute("TrackingID") };
+                foreach (XElement contact in element.Elements("ServiceContact"))
+                {
+                    courtCase.ServiceContacts.Add(new ServiceContact { ID = (string)contact.Attribute("ID"), AssociationCode = (string)contact.Attribute("AssociationCode") });
+                }
+                state.Cases[courtCase.TrackingID] = courtCase;
+            }
+            return state;
+        }
+
+        /// <summary>The hash that AuthenticateUser hands out and later calls send as PasswordHash.</summary>
+        public static string Hash(string password)
+        {
+            using (SHA256 sha = SHA256.Create())
+            {
+                return BitConverter.ToString(sha.ComputeHash(Encoding.UTF8.GetBytes(password))).Replace("-", "");
+            }
+        }
+
+        /// <summary>Refuses a user who is unknown or whose password (or its hash) does not match.</summary>
+        public void CheckUser(string username, string password, string passwordHash)
+        {
+            string known;
+            if (username == null || !Passwords.TryGetValue(username, out known) || (password != known && passwordHash != Hash(known)))
+            {
+                throw new CourtError(BadCredentials, "wrong user name or password for " + username);
+            }
+        }
+
+        public Case FindCase(string trackingID)
+        {
+            Case courtCase;
+            if (trackingID == null || !Cases.TryGetValue(trackingID, out courtCase))
+            {
+                throw new CourtError(UnknownCase, "unknown case " + trackingID);
+            }
+            return courtCase;
+        }
+
+        public void Detach(string trackingID, string contactID)
+        {
+            Case courtCase = FindCase(trackingID);
+            if (courtCase.ServiceContacts.RemoveAll(c => c.ID == contactID) == 0)
+            {
+                throw new CourtError(NotOnCase, contactID + " is not a service contact of case " + trackingID);
+            }
+        }
+
+        public void Attach(string trackingID, string contactID, string associationCode)
+        {
+            Case courtCase = FindCase(trackingID);
+            if (courtCase.ServiceContacts.Exists(c => c.ID == contactID))
+            {
+                throw new CourtError(AlreadyOnCase, contactID + " is already a service contact of case " + trackingID);
+            }
+            courtCase.ServiceContacts.Add(new ServiceContact { ID = contactID, AssociationCode = associationCode });
+        }
+    }
+}
