@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Security.Cryptography.X509Certificates
 Imports System.Xml
 
 ''' <summary>
@@ -8,7 +9,10 @@ Imports System.Xml
 Module Program
     Function Main(ByVal astrArgs() As String) As Integer
         If astrArgs.Length = 0 Then
-            Console.WriteLine("jobs: env | age BIRTHDATE [ASOF] | encrypt TEXT KEY | decrypt TEXT KEY | removeemptytags FILE.xml")
+            Console.WriteLine("jobs: env | age BIRTHDATE [ASOF] | encrypt TEXT KEY | decrypt TEXT KEY | removeemptytags FILE.xml" & vbLf &
+                              "      email FROM TO|TECHNICAL|DEVELOPMENT|ALL SUBJECT BODY [ATTACHMENT...]" & vbLf &
+                              "      ftp ls|get|del|put URI USER PASSWORD [FILE OVERWRITE [RECFM LRECL]]" & vbLf &
+                              "      ftps ls|get|del|put URI USER PASSWORD CERT.pfx [FILE OVERWRITE | OUTFILE]")
             Return 2
         End If
         Select Case astrArgs(0).ToLower()
@@ -31,6 +35,46 @@ Module Program
                 Dim lobjDoc As New XmlDocument
                 lobjDoc.Load(astrArgs(1))
                 Console.WriteLine(Xml.RemoveEmptyTags(lobjDoc).OuterXml)
+            Case "email"
+                Dim ludtSupport As Email.udtSupportType
+                If [Enum].TryParse(astrArgs(2), True, ludtSupport) Then
+                    Email.Send(astrArgs(1), ludtSupport, astrArgs(3), astrArgs(4))
+                ElseIf astrArgs.Length = 5 Then
+                    Email.Send(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4))
+                Else
+                    Email.Send(astrArgs(1), astrArgs(2), astrArgs(3), astrArgs(4), astrArgs.Skip(5).Select(
+                        Function(lstrFile) New Email.EmailAttachment With {.Content = New MemoryStream(File.ReadAllBytes(lstrFile)), .Name = Path.GetFileName(lstrFile)}).ToList())
+                End If
+                Console.WriteLine("sent")
+            Case "ftp", "ftps"
+                Dim lobjUri As New Uri(astrArgs(2))
+                Dim lobjCert As X509Certificate2 = If(astrArgs(0).ToLower() = "ftps", New X509Certificate2(astrArgs(5), ""), Nothing)
+                Select Case astrArgs(1) & If(lobjCert Is Nothing, "", "s")
+                    Case "ls", "lss"
+                        Dim lobjFiles = If(lobjCert Is Nothing, Ftp.GetDirectoryListing(lobjUri, astrArgs(3), astrArgs(4)),
+                                           Ftp.GetDirectoryListingSecure(lobjUri, astrArgs(3), astrArgs(4), lobjCert))
+                        For Each lobjFile In lobjFiles
+                            Console.WriteLine(lobjFile.ModifiedDate.ToString("yyyy-MM-dd HH:mm") & "  " & lobjFile.Path)
+                        Next
+                    Case "get"
+                        Console.Write(New StreamReader(Ftp.GetFile(lobjUri, astrArgs(3), astrArgs(4))).ReadToEnd())
+                    Case "gets"
+                        If astrArgs.Length > 6 Then
+                            Ftp.GetFileSecure(lobjUri, astrArgs(6), astrArgs(3), astrArgs(4), lobjCert)
+                        Else
+                            Console.Write(New StreamReader(Ftp.GetFileSecure(lobjUri, astrArgs(3), astrArgs(4), lobjCert)).ReadToEnd())
+                        End If
+                    Case "del"
+                        Ftp.DeleteFile(lobjUri, astrArgs(3), astrArgs(4))
+                    Case "dels"
+                        Ftp.DeleteFileSecure(lobjUri, astrArgs(3), astrArgs(4), lobjCert)
+                    Case "put"
+                        Ftp.PutFile(lobjUri, New MemoryStream(File.ReadAllBytes(astrArgs(5))), astrArgs(3), astrArgs(4), Boolean.Parse(astrArgs(6)),
+                                    If(astrArgs.Length > 8, astrArgs(7), ""), If(astrArgs.Length > 8, CInt(astrArgs(8)), 0))
+                    Case "puts"
+                        Ftp.PutFileSecure(lobjUri, New MemoryStream(File.ReadAllBytes(astrArgs(6))), astrArgs(3), astrArgs(4), Boolean.Parse(astrArgs(7)), lobjCert)
+                End Select
+                Console.WriteLine("done")
             Case Else
                 Console.WriteLine("unknown job: " & astrArgs(0))
                 Return 2

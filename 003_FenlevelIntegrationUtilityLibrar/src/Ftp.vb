@@ -357,7 +357,7 @@ Public Class Ftp
 		FileSystem.SaveFile(New Uri(strTempDir & "\" & strTempFile), aobjFileMemStream, True)
 
 		' Create the FTP Script to execute
-		strScript = "OPEN " & aobjUri.Host & vbCrLf &
+		strScript = "OPEN " & aobjUri.Host & " " & aobjUri.Port & vbCrLf &
 			astrUser & vbCrLf &
 			astrPassword & vbCrLf &
 			"LITERAL SITE LRECL=" & aintLogicalRecordLength & " RECFM=" & astrRecForm & vbCrLf &
@@ -462,7 +462,7 @@ Public Class Ftp
  ByVal ablnAllowOverwrite As Boolean,
  ByRef aobjCertificate As X509Certificate2)
 
-		Dim strToHost As String = aobjUri.Host
+		Dim strToHost As String = aobjUri.Authority
 		Dim strToPath As String = aobjUri.LocalPath
 		Dim strFolder As String = ""
 		Dim strToFileName As String
