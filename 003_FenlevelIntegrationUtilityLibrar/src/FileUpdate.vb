@@ -499,6 +499,8 @@ Public Class FileUpdate
             ' The stamper must be closed before signing, because the signing API opens the
             ' stamped file by its path and needs the stamp annotations already written to it.
             lobjStamp.Close()
+            ' The stamper leaves its output stream open, and the file is reopened below.
+            lobjStampedFileStream.Close()
 
 
             'Get sign information 

@@ -41,12 +41,12 @@ Public Class StatePersistence
             ' The date is written into the SQL text as a quoted literal, not passed as a
             ' parameter. Seconds are dropped; 5 March at 09:05 becomes '03/05/yyyy 09:05', month
             ' first.
-            lstrPurgeDateTime = "'" & Format$(adtmPurgeAfterDateTime, "MM/dd/yyyy hh:mm") & "'"
+            lstrPurgeDateTime = "'" & Format$(adtmPurgeAfterDateTime, "MM/dd/yyyy HH:mm") & "'"
         End If
         If adtmAlertAfterDateTime = #1/1/1900# Then
             lstrAlertDateTime = "Null"
         Else
-            lstrAlertDateTime = "'" & Format$(adtmAlertAfterDateTime, "MM/dd/yyyy hh:mm") & "'"
+            lstrAlertDateTime = "'" & Format$(adtmAlertAfterDateTime, "MM/dd/yyyy HH:mm") & "'"
         End If
         'Retrieve configuration information
         lRuntimeConfig.Load(Environ$("MSCRUNDIR") & "\" & GetRuntimeEnvironment() & "\ConfigFiles\Fenlevel.Integration.MessageWarehouse.Library.Config.xml")
@@ -96,12 +96,12 @@ Public Class StatePersistence
         If adtmPurgeAfterDateTime = #1/1/1900# Then
             lstrPurgeDateTime = "Null"
         Else
-            lstrPurgeDateTime = "'" & Format$(adtmPurgeAfterDateTime, "MM/dd/yyyy hh:mm") & "'"
+            lstrPurgeDateTime = "'" & Format$(adtmPurgeAfterDateTime, "MM/dd/yyyy HH:mm") & "'"
         End If
         If adtmAlertAfterDateTime = #1/1/1900# Then
             lstrAlertDateTime = "Null"
         Else
-            lstrAlertDateTime = "'" & Format$(adtmAlertAfterDateTime, "MM/dd/yyyy hh:mm") & "'"
+            lstrAlertDateTime = "'" & Format$(adtmAlertAfterDateTime, "MM/dd/yyyy HH:mm") & "'"
         End If
         'Retrieve configuration information
         lRuntimeConfig.Load(Environ$("MSCRUNDIR") & "\" & GetRuntimeEnvironment() & "\ConfigFiles\Fenlevel.Integration.MessageWarehouse.Library.Config.xml")

@@ -640,6 +640,7 @@ Public Class SvcAccount
         Throw New Exception("Unable to delete service account: " & ex.Message)
       End If
     End Try
+    mblnIsDeletedField = True
 
   End Sub
 
