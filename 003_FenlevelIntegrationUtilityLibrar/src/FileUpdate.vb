@@ -327,7 +327,7 @@ Public Class FileUpdate
 
             ' The signing API works on file paths, so the PDF goes through a temp file. The
             ' GUID in the name keeps concurrent calls from sharing a file.
-            lstrFilePath = Environ("FENLEVELRunDir") & "\" & ProgramExecution.GetRuntimeEnvironment() & "\Appfiles\Temp\" & Guid.NewGuid.ToString & ".pdf"
+            lstrFilePath = Environ("FENLEVELRunDir") & "\" & ProgramExecution.GetRuntimeEnvironment() & "\AppFiles\Temp\" & Guid.NewGuid.ToString & ".pdf"
 
             FileSystem.SaveFile(New Uri(lstrFilePath), aobjPdfMemoryStream, True)
 
@@ -499,6 +499,8 @@ Public Class FileUpdate
             ' The stamper must be closed before signing, because the signing API opens the
             ' stamped file by its path and needs the stamp annotations already written to it.
             lobjStamp.Close()
+            ' The stamper leaves its output stream open, and the file is reopened below.
+            lobjStampedFileStream.Close()
 
 
             'Get sign information 

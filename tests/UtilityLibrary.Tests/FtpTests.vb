@@ -55,7 +55,6 @@ Public Class FtpTests
         ' The library runs cmd.exe with an FTP script: the stand-in in stubs/cmd
         Environment.SetEnvironmentVariable("PATH", Path.GetFullPath(Path.Combine(RunFolder.Root, "..", "..", "..", "stubs", "cmd")) &
                                            Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
-        Directory.CreateDirectory(Path.Combine(mstrEnvFolder, "AppFiles", "Temp"))
         Directory.CreateDirectory(Path.Combine(mstrEnvFolder, "Logs"))
         Dim lobjUri As New Uri("ftp://" & Address("FtpServer") & "/" & mstrFolder & "/records.txt")
         Ftp.PutFile(lobjUri, Content("RECORD 1" & vbLf & "RECORD 2" & vbLf), mstrUser, mstrPassword, False, "FB", 80)

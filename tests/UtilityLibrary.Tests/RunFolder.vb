@@ -8,6 +8,11 @@ Public Module RunFolder
     Public ReadOnly Property Root As String =
         Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", ".."))
 
+    ' The library's temp folder, made once before any test runs.
+    Sub New()
+        Directory.CreateDirectory(Path.Combine(Root, "TEST", "AppFiles", "Temp"))
+    End Sub
+
     Public Function Use() As String
         For Each lstrName As String In {"FENLEVELRunDir", "MSCRUNDIR", "FenlevelRunDir"}
             Environment.SetEnvironmentVariable(lstrName, Root)
