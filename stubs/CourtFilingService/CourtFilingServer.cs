@@ -37,6 +37,7 @@ namespace CourtFilingService
                 { "ECFAuthenticateUser", Tuple.Create("UserAuthenticationResponseMessage", (Operation)AuthenticateUser) },
                 { "ECFDetachServiceContact", Tuple.Create("DetachServiceContactResponseMessage", (Operation)DetachServiceContact) },
                 { "ECFAttachServiceContact", Tuple.Create("AttachServiceContactResponseMessage", (Operation)AttachServiceContact) },
+                { "ECFReviewFiling", Tuple.Create("MessageReceiptMessage", (Operation)ReviewFiling) },
             };
             listener.Prefixes.Add("http://127.0.0.1:" + port + "/");
             listener.Start();
@@ -161,6 +162,43 @@ namespace CourtFilingService
             string associationCode = Text(message, "PersonOtherIdentification", "IdentificationID");
             state.Attach(trackingID, contactID, associationCode);
             return contactID + " (" + associationCode + ") attached to case " + trackingID + Contacts(trackingID);
+        }
+
+        /// <summary>Records the filing's documents against the case and, when the filing carries
+        /// electronic service information, serves them on each of the case's service contacts. The
+        /// receipt identifies the new filing and its documents.</summary>
+        string ReviewFiling(XElement message, XElement user, List<XElement> reply)
+        {
+            CheckUser(user);
+            string trackingID = Text(message, "Case", "CaseTrackingID");
+            Filing filing = state.File(trackingID, UserField(user, "Username"), message.Elements()
+                .Where(e => e.Name.LocalName == "FilingLeadDocument" || e.Name.LocalName == "FilingConnectedDocument")
+                .Select(e => new FiledDocument { Description = Text(e, "DocumentDescriptionText"), Content = Convert.FromBase64String(e.Descendants().First(b => b.Name.LocalName == "BinaryBase64Object").Value) }));
+            StringBuilder done = new StringBuilder(filing.ID + " by " + filing.Filer + " into case " + trackingID);
+            reply.Add(Identification(filing.ID, "Filing"));
+            foreach (FiledDocument document in filing.Documents)
+            {
+                reply.Add(Identification(document.ID, "Document"));
+                done.Append("\n  document " + document.ID + " " + document.Description + " (" + document.Content.Length + " bytes): " + Excerpt(document.Content));
+            }
+            bool serve = message.Elements().Any(e => e.Name.LocalName == "ElectronicServiceInformation");
+            foreach (ServiceContact contact in serve ? state.FindCase(trackingID).ServiceContacts : new List<ServiceContact>())
+            {
+                done.Append("\n  served on " + contact.ID + " (" + contact.AssociationCode + "): " + string.Join(", ", filing.Documents.Select(d => d.Description)));
+            }
+            return done.Append(serve ? "" : "\n  not served").ToString();
+        }
+
+        static XElement Identification(string id, string category)
+        {
+            return new XElement(Nc + "DocumentIdentification", new XElement(Nc + "IdentificationID", id), new XElement(Nc + "IdentificationCategoryText", category));
+        }
+
+        /// <summary>A document's content as one line of text, cut after 120 characters.</summary>
+        static string Excerpt(byte[] content)
+        {
+            string text = string.Join(" ", Encoding.UTF8.GetString(content).Split((char[])null, StringSplitOptions.RemoveEmptyEntries));
+            return text.Length > 120 ? text.Substring(0, 120) + "..." : text;
         }
     }
 }

@@ -32,6 +32,23 @@ namespace CourtFilingService
     {
         public string TrackingID;
         public readonly List<ServiceContact> ServiceContacts = new List<ServiceContact>();
+        public readonly List<Filing> Filings = new List<Filing>();
+    }
+
+    /// <summary>A document filed into a case, with its content.</summary>
+    public class FiledDocument
+    {
+        public string ID;
+        public string Description;
+        public byte[] Content;
+    }
+
+    /// <summary>A filing recorded against a case: who filed it, and its documents, lead first.</summary>
+    public class Filing
+    {
+        public string ID;
+        public string Filer;
+        public readonly List<FiledDocument> Documents = new List<FiledDocument>();
     }
 
     /// <summary>Filing users with their passwords, and cases by tracking id.</summary>
@@ -41,6 +58,7 @@ namespace CourtFilingService
 
         public readonly Dictionary<string, string> Passwords = new Dictionary<string, string>();
         public readonly Dictionary<string, Case> Cases = new Dictionary<string, Case>();
+        int filingCount;
 
         public static CourtState Load(string path)
         {
@@ -108,6 +126,21 @@ namespace CourtFilingService
                 throw new CourtError(AlreadyOnCase, contactID + " is already a service contact of case " + trackingID);
             }
             courtCase.ServiceContacts.Add(new ServiceContact { ID = contactID, AssociationCode = associationCode });
+        }
+
+        /// <summary>Records a filing of these documents against the case, giving the filing and each
+        /// document a new id.</summary>
+        public Filing File(string trackingID, string filer, IEnumerable<FiledDocument> documents)
+        {
+            Case courtCase = FindCase(trackingID);
+            Filing filing = new Filing { ID = "FIL" + ++filingCount, Filer = filer };
+            foreach (FiledDocument document in documents)
+            {
+                document.ID = filing.ID + "-" + (filing.Documents.Count + 1);
+                filing.Documents.Add(document);
+            }
+            courtCase.Filings.Add(filing);
+            return filing;
         }
     }
 }

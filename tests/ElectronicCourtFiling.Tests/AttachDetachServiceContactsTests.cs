@@ -13,13 +13,17 @@ namespace ElectronicCourtFiling.Tests
 {
     /// <summary>
     /// Starts the court service stand-in in this process, with its shipped seed data, on the port that
-    /// the program's endpoints name, unless a stand-in is already listening there.
+    /// the program's endpoints name, unless a stand-in is already listening there. Test classes that
+    /// run in parallel each make one: the first starts it, the others find it listening.
     /// </summary>
     public class CourtServiceFixture
     {
+        static readonly object Starting = new object();
+
         public CourtServiceFixture()
         {
             int port = new CourtRecordService_4_0Client("CourtRecordService_4_0_cu").Endpoint.Address.Uri.Port;
+            lock (Starting)
             try
             {
                 using (new TcpClient("127.0.0.1", port))

@@ -12,6 +12,8 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
         
         private string passwordField;
         
+        private string passwordHashField;
+        
         /// <remarks/>
         [System.Xml.Serialization.XmlElementAttribute(Order=0)]
         public string Username {
@@ -33,6 +35,18 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
             set {
                 this.passwordField = value;
                 this.RaisePropertyChanged("Password");
+            }
+        }
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute(Order=2)]
+        public string PasswordHash {
+            get {
+                return this.passwordHashField;
+            }
+            set {
+                this.passwordHashField = value;
+                this.RaisePropertyChanged("PasswordHash");
             }
         }
         
@@ -73,14 +87,24 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
     [System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")]
     [System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)]
     [System.ServiceModel.MessageContractAttribute(WrapperName="ECFReviewFiling", WrapperNamespace="http://www.courts.state.mn.us/IS/02", IsWrapped=true)]
-    public partial class ReviewFilingRequestMessage_4_0 {
+    public partial class ReviewFilingRequestMessage_4_0 {        
+        [System.ServiceModel.MessageHeaderAttribute(Namespace="http://www.courts.state.mn.us/IS/02")]
+        public FilingUser FilingUser;
+        
+        [System.ServiceModel.MessageBodyMemberAttribute(Namespace="http://www.courts.state.mn.us/IS/02", Order=0)]
+        public CoreFilingMessageType CoreFilingMessage;
     }
     
     [System.Diagnostics.DebuggerStepThroughAttribute()]
     [System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")]
     [System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)]
     [System.ServiceModel.MessageContractAttribute(WrapperName="ECFReviewFiling2", WrapperNamespace="http://www.courts.state.mn.us/IS/02", IsWrapped=true)]
-    public partial class ReviewFilingRequestMessage_4_0_1 {
+    public partial class ReviewFilingRequestMessage_4_0_1 {        
+        [System.ServiceModel.MessageHeaderAttribute(Namespace="http://www.courts.state.mn.us/IS/02")]
+        public FilingUser FilingUser;
+        
+        [System.ServiceModel.MessageBodyMemberAttribute(Namespace="http://www.courts.state.mn.us/IS/02", Order=0)]
+        public CoreFilingMessageType CoreFilingMessage;
     }
     
     [System.Diagnostics.DebuggerStepThroughAttribute()]
@@ -88,6 +112,9 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
     [System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)]
     [System.ServiceModel.MessageContractAttribute(WrapperName="ECFReviewFilingResponse", WrapperNamespace="http://www.courts.state.mn.us/IS/02", IsWrapped=true)]
     public partial class ReviewFilingResponseMessage_4_0 {
+        
+        [System.ServiceModel.MessageBodyMemberAttribute(Namespace="http://www.courts.state.mn.us/IS/02", Order=0)]
+        public MessageReceiptMessageType MessageReceiptMessage;
     }
     
     [System.Diagnostics.DebuggerStepThroughAttribute()]

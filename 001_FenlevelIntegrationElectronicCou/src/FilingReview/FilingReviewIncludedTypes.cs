@@ -28,7 +28,6 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
     public partial class AugmentationType { }
     public partial class BackorderReasonType : TextType1 { }
     public partial class BankruptcyCaseType : ComplexObjectType { }
-    public partial class BinaryType : ComplexObjectType { }
     public partial class BiometricType : ComplexObjectType { }
     public partial class BookingType : ComplexObjectType { }
     public partial class BuildingNumberType : TextType1 { }
@@ -42,7 +41,6 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
     public partial class CaseFilingType : ComplexObjectType { }
     public partial class CaseOfficialType1 : CaseOfficialType { }
     public partial class CaseParticipantType : EntityType { }
-    public partial class CaseType : ComplexObjectType { }
     public partial class CertificateTypeType : TextType1 { }
     public partial class ChannelType : TextType1 { }
     public partial class ChargeDispositionType : ComplexObjectType { }
@@ -60,7 +58,6 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
     public partial class ContractSubdivisionType : TextType1 { }
     public partial class ContractTypeType : TextType1 { }
     public partial class ConveyanceType : ComplexObjectType { }
-    public partial class CoreFilingMessageType : ComplexObjectType { }
     public partial class CountrySubentityType : TextType1 { }
     public partial class CourtAppearanceType : ComplexObjectType { }
     public partial class CourtCodelistType : ComplexObjectType { }
@@ -90,17 +87,13 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
     public partial class DevelopmentPolicyParametersType : ComplexObjectType { }
     public partial class DispositionType : ComplexObjectType { }
     public partial class DistrictType : TextType1 { }
-    public partial class DocumentAttachmentType : ComplexObjectType { }
+    public partial class DocumentAttachmentType : BinaryType { }
     public partial class DocumentCourtAssociationType : ComplexObjectType { }
     public partial class DocumentHashType : TextType1 { }
     public partial class DocumentOptionalServiceType : ComplexObjectType { }
     public partial class DocumentQueryMessageType : ComplexObjectType { }
-    public partial class DocumentRenditionMetadataType : ComplexObjectType { }
-    public partial class DocumentRenditionType : ComplexObjectType { }
     public partial class DocumentResponseMessageType : ComplexObjectType { }
     public partial class DocumentSignatureType : ComplexObjectType { }
-    public partial class DocumentType : ComplexObjectType { }
-    public partial class DocumentType1 : DocumentType { }
     public partial class DocumentType2 : ComplexObjectType { }
     public partial class DocumentTypeType : TextType1 { }
     public partial class DomesticCaseChildSupportPetitionType : ComplexObjectType { }
@@ -185,7 +178,6 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
     public partial class MatchingFilingType : ComplexObjectType { }
     public partial class MeasureType { }
     public partial class MeasureType2 : ComplexObjectType { }
-    public partial class MessageReceiptMessageType : ComplexObjectType { }
     public partial class MetadataType { }
     public partial class NANPTelephoneNumberType : ComplexObjectType { }
     public partial class NameSuffixType : TextType1 { }

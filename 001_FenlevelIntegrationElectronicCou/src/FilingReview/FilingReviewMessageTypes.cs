@@ -331,4 +331,272 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
             }
         }
     }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:CoreFilingMessage-4.0")]
+    public partial class CoreFilingMessageType : ComplexObjectType {
+        
+        private IdentificationType sendingMDELocationIDField;
+        
+        private string sendingMDEProfileCodeField;
+        
+        private EntityType documentSubmitterField;
+        
+        private CaseType caseField;
+        
+        private ElectronicServiceInformationType[] electronicServiceInformationField;
+        
+        private DocumentType1 filingLeadDocumentField;
+        
+        private DocumentType1[] filingConnectedDocumentField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute(IsNullable=true, Order=0)]
+        public IdentificationType SendingMDELocationID {
+            get {
+                return this.sendingMDELocationIDField;
+            }
+            set {
+                this.sendingMDELocationIDField = value;
+                this.RaisePropertyChanged("SendingMDELocationID");
+            }
+        }
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute(DataType="anyURI", Order=1)]
+        public string SendingMDEProfileCode {
+            get {
+                return this.sendingMDEProfileCodeField;
+            }
+            set {
+                this.sendingMDEProfileCodeField = value;
+                this.RaisePropertyChanged("SendingMDEProfileCode");
+            }
+        }
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute(IsNullable=true, Order=2)]
+        public EntityType DocumentSubmitter {
+            get {
+                return this.documentSubmitterField;
+            }
+            set {
+                this.documentSubmitterField = value;
+                this.RaisePropertyChanged("DocumentSubmitter");
+            }
+        }
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute(IsNullable=true, Order=3)]
+        public CaseType Case {
+            get {
+                return this.caseField;
+            }
+            set {
+                this.caseField = value;
+                this.RaisePropertyChanged("Case");
+            }
+        }
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute("ElectronicServiceInformation", IsNullable=true, Order=4)]
+        public ElectronicServiceInformationType[] ElectronicServiceInformation {
+            get {
+                return this.electronicServiceInformationField;
+            }
+            set {
+                this.electronicServiceInformationField = value;
+                this.RaisePropertyChanged("ElectronicServiceInformation");
+            }
+        }
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute(IsNullable=true, Order=5)]
+        public DocumentType1 FilingLeadDocument {
+            get {
+                return this.filingLeadDocumentField;
+            }
+            set {
+                this.filingLeadDocumentField = value;
+                this.RaisePropertyChanged("FilingLeadDocument");
+            }
+        }
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute("FilingConnectedDocument", IsNullable=true, Order=6)]
+        public DocumentType1[] FilingConnectedDocument {
+            get {
+                return this.filingConnectedDocumentField;
+            }
+            set {
+                this.filingConnectedDocumentField = value;
+                this.RaisePropertyChanged("FilingConnectedDocument");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://niem.gov/niem/niem-core/2.0")]
+    public partial class CaseType : ComplexObjectType {
+        
+        private @string caseTrackingIDField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute(IsNullable=true, Order=0)]
+        public @string CaseTrackingID {
+            get {
+                return this.caseTrackingIDField;
+            }
+            set {
+                this.caseTrackingIDField = value;
+                this.RaisePropertyChanged("CaseTrackingID");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://niem.gov/niem/niem-core/2.0")]
+    public partial class DocumentType : ComplexObjectType {
+        
+        private TextType documentDescriptionTextField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute(IsNullable=true, Order=0)]
+        public TextType DocumentDescriptionText {
+            get {
+                return this.documentDescriptionTextField;
+            }
+            set {
+                this.documentDescriptionTextField = value;
+                this.RaisePropertyChanged("DocumentDescriptionText");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:CommonTypes-4.0")]
+    public partial class DocumentType1 : DocumentType {
+        
+        private DocumentRenditionType[] documentRenditionField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute("DocumentRendition", IsNullable=true, Order=0)]
+        public DocumentRenditionType[] DocumentRendition {
+            get {
+                return this.documentRenditionField;
+            }
+            set {
+                this.documentRenditionField = value;
+                this.RaisePropertyChanged("DocumentRendition");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:CommonTypes-4.0")]
+    public partial class DocumentRenditionType : ComplexObjectType {
+        
+        private DocumentRenditionMetadataType documentRenditionMetadataField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute(IsNullable=true, Order=0)]
+        public DocumentRenditionMetadataType DocumentRenditionMetadata {
+            get {
+                return this.documentRenditionMetadataField;
+            }
+            set {
+                this.documentRenditionMetadataField = value;
+                this.RaisePropertyChanged("DocumentRenditionMetadata");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:CommonTypes-4.0")]
+    public partial class DocumentRenditionMetadataType : ComplexObjectType {
+        
+        private DocumentAttachmentType[] documentAttachmentField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute("DocumentAttachment", IsNullable=true, Order=0)]
+        public DocumentAttachmentType[] DocumentAttachment {
+            get {
+                return this.documentAttachmentField;
+            }
+            set {
+                this.documentAttachmentField = value;
+                this.RaisePropertyChanged("DocumentAttachment");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://niem.gov/niem/niem-core/2.0")]
+    public partial class BinaryType : ComplexObjectType {
+        
+        private byte[] binaryBase64ObjectField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute("BinaryBase64Object", DataType="base64Binary", IsNullable=true, Order=0)]
+        public byte[] BinaryBase64Object {
+            get {
+                return this.binaryBase64ObjectField;
+            }
+            set {
+                this.binaryBase64ObjectField = value;
+                this.RaisePropertyChanged("BinaryBase64Object");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:MessageReceiptMessage-4.0")]
+    public partial class MessageReceiptMessageType : QueryResponseMessageType {
+        
+        private IdentificationType[] documentIdentificationField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute("DocumentIdentification", Namespace="http://niem.gov/niem/niem-core/2.0", IsNullable=true, Order=0)]
+        public IdentificationType[] DocumentIdentification {
+            get {
+                return this.documentIdentificationField;
+            }
+            set {
+                this.documentIdentificationField = value;
+                this.RaisePropertyChanged("DocumentIdentification");
+            }
+        }
+    }
 }
