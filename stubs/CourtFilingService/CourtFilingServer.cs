@@ -38,6 +38,9 @@ namespace CourtFilingService
                 { "ECFDetachServiceContact", Tuple.Create("DetachServiceContactResponseMessage", (Operation)DetachServiceContact) },
                 { "ECFAttachServiceContact", Tuple.Create("AttachServiceContactResponseMessage", (Operation)AttachServiceContact) },
                 { "ECFReviewFiling", Tuple.Create("MessageReceiptMessage", (Operation)ReviewFiling) },
+                { "ECFReviewFiling2", Tuple.Create("MessageReceiptMessage", (Operation)ReviewFiling) },
+                { "ECFGetFilingList", Tuple.Create("FilingListResponseMessage", (Operation)GetFilingList) },
+                { "ECFGetDocument", Tuple.Create("DocumentResponseMessage", (Operation)GetDocument) },
             };
             listener.Prefixes.Add("http://127.0.0.1:" + port + "/");
             listener.Start();
@@ -102,7 +105,8 @@ namespace CourtFilingService
                 reply.Clear();
             }
             Console.WriteLine(request.Name.LocalName.Substring(3) + " " + done);
-            return new XElement(Court + (request.Name.LocalName + "Response"), new XElement(Court + operation.Item1, error, reply));
+            // ReviewFiling2 answers with ReviewFiling's reply message.
+            return new XElement(Court + (request.Name.LocalName.TrimEnd('2') + "Response"), new XElement(Court + operation.Item1, error, reply));
         }
 
         static XElement Error(string code, string text)
@@ -175,10 +179,9 @@ namespace CourtFilingService
                 .Where(e => e.Name.LocalName == "FilingLeadDocument" || e.Name.LocalName == "FilingConnectedDocument")
                 .Select(e => new FiledDocument { Description = Text(e, "DocumentDescriptionText"), Content = Convert.FromBase64String(e.Descendants().First(b => b.Name.LocalName == "BinaryBase64Object").Value) }));
             StringBuilder done = new StringBuilder(filing.ID + " by " + filing.Filer + " into case " + trackingID);
-            reply.Add(Identification(filing.ID, "Filing"));
+            reply.AddRange(Identifications(filing));
             foreach (FiledDocument document in filing.Documents)
             {
-                reply.Add(Identification(document.ID, "Document"));
                 done.Append("\n  document " + document.ID + " " + document.Description + " (" + document.Content.Length + " bytes): " + Excerpt(document.Content));
             }
             bool serve = message.Elements().Any(e => e.Name.LocalName == "ElectronicServiceInformation");
@@ -189,9 +192,32 @@ namespace CourtFilingService
             return done.Append(serve ? "" : "\n  not served").ToString();
         }
 
-        static XElement Identification(string id, string category)
+        /// <summary>The identifications of a filing and then of each of its documents.</summary>
+        static IEnumerable<XElement> Identifications(Filing filing)
         {
-            return new XElement(Nc + "DocumentIdentification", new XElement(Nc + "IdentificationID", id), new XElement(Nc + "IdentificationCategoryText", category));
+            return new[] { Tuple.Create(filing.ID, "Filing") }.Concat(filing.Documents.Select(d => Tuple.Create(d.ID, "Document")))
+                .Select(i => new XElement(Nc + "DocumentIdentification", new XElement(Nc + "IdentificationID", i.Item1), new XElement(Nc + "IdentificationCategoryText", i.Item2)));
+        }
+
+        /// <summary>The filings recorded for the case, each with its identifications.</summary>
+        string GetFilingList(XElement message, XElement user, List<XElement> reply)
+        {
+            CheckUser(user);
+            string trackingID = Text(message, "CaseTrackingID");
+            List<Filing> filings = state.FindCase(trackingID).Filings;
+            reply.AddRange(filings.Select(f => new XElement(Ecf + "MatchingFiling", Identifications(f))));
+            return "case " + trackingID + ": " + filings.Count + " filings";
+        }
+
+        /// <summary>A document filed into the case, with its content.</summary>
+        string GetDocument(XElement message, XElement user, List<XElement> reply)
+        {
+            string trackingID = Text(message, "CaseTrackingID"), documentID = Text(message, "DocumentIdentification", "IdentificationID");
+            FiledDocument document = state.FindDocument(trackingID, documentID);
+            reply.Add(new XElement(Court + "Document", new XElement(Nc + "DocumentDescriptionText", document.Description),
+                new XElement(Ecf + "DocumentRendition", new XElement(Ecf + "DocumentRenditionMetadata",
+                    new XElement(Ecf + "DocumentAttachment", new XElement(Nc + "BinaryBase64Object", Convert.ToBase64String(document.Content)))))));
+            return documentID + " of case " + trackingID + ": " + document.Description + " (" + document.Content.Length + " bytes)";
         }
 
         /// <summary>A document's content as one line of text, cut after 120 characters.</summary>

@@ -58,6 +58,7 @@ namespace CourtFilingService
 
         public readonly Dictionary<string, string> Passwords = new Dictionary<string, string>();
         public readonly Dictionary<string, Case> Cases = new Dictionary<string, Case>();
+        public const string UnknownDocument = "5";
         int filingCount;
 
         public static CourtState Load(string path)
@@ -141,6 +142,19 @@ namespace CourtFilingService
             }
             courtCase.Filings.Add(filing);
             return filing;
+        }
+
+        public FiledDocument FindDocument(string trackingID, string documentID)
+        {
+            foreach (Filing filing in FindCase(trackingID).Filings)
+            {
+                FiledDocument document = filing.Documents.Find(d => d.ID == documentID);
+                if (document != null)
+                {
+                    return document;
+                }
+            }
+            throw new CourtError(UnknownDocument, "unknown document " + documentID + " in case " + trackingID);
         }
     }
 }

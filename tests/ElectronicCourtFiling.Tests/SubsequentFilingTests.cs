@@ -1,8 +1,10 @@
 using System;
+using System.Configuration;
 using System.IO;
 using System.Reflection;
 using System.Text.RegularExpressions;
 using CourtFilingService;
+using Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord;
 using Fenlevel.Integration.Galrirex.Service.v4;
 using Fenlevel.Integration.Galrirex.Service.v4.Helper;
 using Xunit;
@@ -42,6 +44,10 @@ namespace ElectronicCourtFiling.Tests
             Assert.Equal(2, receipt.Length);
             Assert.Matches("^Filing FIL[0-9]+$", receipt[0]);
             Assert.Equal("Document " + receipt[0].Substring(7) + "-1", receipt[1]);
+            // The court holds the content of the file that the settings name.
+            DocumentQueryMessageType query = new DocumentQueryMessageType { CaseTrackingID = new @string { Value = FilingHelper.CaseNumber }, DocumentIdentification = new IdentificationType { IdentificationID = new @string { Value = receipt[1].Substring(9) } } };
+            Assert.Equal(File.ReadAllBytes(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, ConfigurationManager.AppSettings["SingleDocumentFileOnly.Document"])),
+                new CourtRecordService_4_0Client("CourtRecordService_4_0_cu").GetDocument(query).Document.DocumentRendition[0].DocumentRenditionMetadata.DocumentAttachment[0].BinaryBase64Object);
         }
 
         [Fact]

@@ -26,8 +26,6 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord {
     public partial class DescriptionType : TextType1 { }
     public partial class DistrictType : TextType1 { }
     public partial class DocumentHashType : TextType1 { }
-    public partial class DocumentQueryMessageType : ComplexObjectType { }
-    public partial class DocumentResponseMessageType : ComplexObjectType { }
     public partial class DocumentTypeType : TextType1 { }
     public partial class ElectronicMailType : TextType1 { }
     public partial class ExemptionReasonType : TextType1 { }

@@ -122,6 +122,12 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
     [System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)]
     [System.ServiceModel.MessageContractAttribute(WrapperName="ECFGetFilingList", WrapperNamespace="http://www.courts.state.mn.us/IS/02", IsWrapped=true)]
     public partial class FilingListQueryMessage_4_0 {
+        
+        [System.ServiceModel.MessageHeaderAttribute(Namespace="http://www.courts.state.mn.us/IS/02")]
+        public FilingUser FilingUser;
+        
+        [System.ServiceModel.MessageBodyMemberAttribute(Namespace="http://www.courts.state.mn.us/IS/02", Order=0)]
+        public FilingListQueryMessageType FilingListQueryMessage;
     }
     
     [System.Diagnostics.DebuggerStepThroughAttribute()]
@@ -129,6 +135,9 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
     [System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)]
     [System.ServiceModel.MessageContractAttribute(WrapperName="ECFGetFilingListResponse", WrapperNamespace="http://www.courts.state.mn.us/IS/02", IsWrapped=true)]
     public partial class FilingListResponseMessage_4_0 {
+        
+        [System.ServiceModel.MessageBodyMemberAttribute(Namespace="http://www.courts.state.mn.us/IS/02", Order=0)]
+        public FilingListResponseMessageType FilingListResponseMessage;
     }
     
     [System.Diagnostics.DebuggerStepThroughAttribute()]

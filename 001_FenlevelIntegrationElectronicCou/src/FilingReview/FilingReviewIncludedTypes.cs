@@ -121,8 +121,6 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
     public partial class FilingAssemblyInProgressMessageType : ComplexObjectType { }
     public partial class FilingCancelledMessageType : ComplexObjectType { }
     public partial class FilingCancelledResponseMessageType : ComplexObjectType { }
-    public partial class FilingListQueryMessageType : ComplexObjectType { }
-    public partial class FilingListResponseMessageType : ComplexObjectType { }
     public partial class FilingReceivedMessageType : ComplexObjectType { }
     public partial class FilingReceivedResponseMessageType : ComplexObjectType { }
     public partial class FilingStatusQueryMessageType : ComplexObjectType { }
@@ -175,7 +173,6 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
     public partial class MarksType : TextType1 { }
     public partial class MarriageAssociationType : ComplexObjectType { }
     public partial class MarriageStatusType : ComplexObjectType { }
-    public partial class MatchingFilingType : ComplexObjectType { }
     public partial class MeasureType { }
     public partial class MeasureType2 : ComplexObjectType { }
     public partial class MetadataType { }

@@ -599,4 +599,73 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview {
             }
         }
     }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:FilingListQueryMessage-4.0")]
+    public partial class FilingListQueryMessageType : ComplexObjectType {
+        
+        private @string caseTrackingIDField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute(IsNullable=true, Order=0)]
+        public @string CaseTrackingID {
+            get {
+                return this.caseTrackingIDField;
+            }
+            set {
+                this.caseTrackingIDField = value;
+                this.RaisePropertyChanged("CaseTrackingID");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:FilingListResponseMessage-4.0")]
+    public partial class FilingListResponseMessageType : QueryResponseMessageType {
+        
+        private MatchingFilingType[] matchingFilingField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute("MatchingFiling", Namespace="urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:CommonTypes-4.0", IsNullable=true, Order=0)]
+        public MatchingFilingType[] MatchingFiling {
+            get {
+                return this.matchingFilingField;
+            }
+            set {
+                this.matchingFilingField = value;
+                this.RaisePropertyChanged("MatchingFiling");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:CommonTypes-4.0")]
+    public partial class MatchingFilingType : ComplexObjectType {
+        
+        private IdentificationType[] documentIdentificationField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute("DocumentIdentification", Namespace="http://niem.gov/niem/niem-core/2.0", IsNullable=true, Order=0)]
+        public IdentificationType[] DocumentIdentification {
+            get {
+                return this.documentIdentificationField;
+            }
+            set {
+                this.documentIdentificationField = value;
+                this.RaisePropertyChanged("DocumentIdentification");
+            }
+        }
+    }
 }
