@@ -37,6 +37,10 @@ namespace CourtFilingService
                 { "ECFAuthenticateUser", Tuple.Create("UserAuthenticationResponseMessage", (Operation)AuthenticateUser) },
                 { "ECFDetachServiceContact", Tuple.Create("DetachServiceContactResponseMessage", (Operation)DetachServiceContact) },
                 { "ECFAttachServiceContact", Tuple.Create("AttachServiceContactResponseMessage", (Operation)AttachServiceContact) },
+                { "ECFReviewFiling", Tuple.Create("MessageReceiptMessage", (Operation)ReviewFiling) },
+                { "ECFReviewFiling2", Tuple.Create("MessageReceiptMessage", (Operation)ReviewFiling) },
+                { "ECFGetFilingList", Tuple.Create("FilingListResponseMessage", (Operation)GetFilingList) },
+                { "ECFGetDocument", Tuple.Create("DocumentResponseMessage", (Operation)GetDocument) },
             };
             listener.Prefixes.Add("http://127.0.0.1:" + port + "/");
             listener.Start();
@@ -101,7 +105,8 @@ namespace CourtFilingService
                 reply.Clear();
             }
             Console.WriteLine(request.Name.LocalName.Substring(3) + " " + done);
-            return new XElement(Court + (request.Name.LocalName + "Response"), new XElement(Court + operation.Item1, error, reply));
+            // ReviewFiling2 answers with ReviewFiling's reply message.
+            return new XElement(Court + (request.Name.LocalName.TrimEnd('2') + "Response"), new XElement(Court + operation.Item1, error, reply));
         }
 
         static XElement Error(string code, string text)
@@ -161,6 +166,65 @@ namespace CourtFilingService
             string associationCode = Text(message, "PersonOtherIdentification", "IdentificationID");
             state.Attach(trackingID, contactID, associationCode);
             return contactID + " (" + associationCode + ") attached to case " + trackingID + Contacts(trackingID);
+        }
+
+        /// <summary>Records the filing's documents against the case and, when the filing carries
+        /// electronic service information, serves them on each of the case's service contacts. The
+        /// receipt identifies the new filing and its documents.</summary>
+        string ReviewFiling(XElement message, XElement user, List<XElement> reply)
+        {
+            CheckUser(user);
+            string trackingID = Text(message, "Case", "CaseTrackingID");
+            Filing filing = state.File(trackingID, UserField(user, "Username"), message.Elements()
+                .Where(e => e.Name.LocalName == "FilingLeadDocument" || e.Name.LocalName == "FilingConnectedDocument")
+                .Select(e => new FiledDocument { Description = Text(e, "DocumentDescriptionText"), Content = Convert.FromBase64String(e.Descendants().First(b => b.Name.LocalName == "BinaryBase64Object").Value) }));
+            StringBuilder done = new StringBuilder(filing.ID + " by " + filing.Filer + " into case " + trackingID);
+            reply.AddRange(Identifications(filing));
+            foreach (FiledDocument document in filing.Documents)
+            {
+                done.Append("\n  document " + document.ID + " " + document.Description + " (" + document.Content.Length + " bytes): " + Excerpt(document.Content));
+            }
+            bool serve = message.Elements().Any(e => e.Name.LocalName == "ElectronicServiceInformation");
+            foreach (ServiceContact contact in serve ? state.FindCase(trackingID).ServiceContacts : new List<ServiceContact>())
+            {
+                done.Append("\n  served on " + contact.ID + " (" + contact.AssociationCode + "): " + string.Join(", ", filing.Documents.Select(d => d.Description)));
+            }
+            return done.Append(serve ? "" : "\n  not served").ToString();
+        }
+
+        /// <summary>The identifications of a filing and then of each of its documents.</summary>
+        static IEnumerable<XElement> Identifications(Filing filing)
+        {
+            return new[] { Tuple.Create(filing.ID, "Filing") }.Concat(filing.Documents.Select(d => Tuple.Create(d.ID, "Document")))
+                .Select(i => new XElement(Nc + "DocumentIdentification", new XElement(Nc + "IdentificationID", i.Item1), new XElement(Nc + "IdentificationCategoryText", i.Item2)));
+        }
+
+        /// <summary>The filings recorded for the case, each with its identifications.</summary>
+        string GetFilingList(XElement message, XElement user, List<XElement> reply)
+        {
+            CheckUser(user);
+            string trackingID = Text(message, "CaseTrackingID");
+            List<Filing> filings = state.FindCase(trackingID).Filings;
+            reply.AddRange(filings.Select(f => new XElement(Ecf + "MatchingFiling", Identifications(f))));
+            return "case " + trackingID + ": " + filings.Count + " filings";
+        }
+
+        /// <summary>A document filed into the case, with its content.</summary>
+        string GetDocument(XElement message, XElement user, List<XElement> reply)
+        {
+            string trackingID = Text(message, "CaseTrackingID"), documentID = Text(message, "DocumentIdentification", "IdentificationID");
+            FiledDocument document = state.FindDocument(trackingID, documentID);
+            reply.Add(new XElement(Court + "Document", new XElement(Nc + "DocumentDescriptionText", document.Description),
+                new XElement(Ecf + "DocumentRendition", new XElement(Ecf + "DocumentRenditionMetadata",
+                    new XElement(Ecf + "DocumentAttachment", new XElement(Nc + "BinaryBase64Object", Convert.ToBase64String(document.Content)))))));
+            return documentID + " of case " + trackingID + ": " + document.Description + " (" + document.Content.Length + " bytes)";
+        }
+
+        /// <summary>A document's content as one line of text, cut after 120 characters.</summary>
+        static string Excerpt(byte[] content)
+        {
+            string text = string.Join(" ", Encoding.UTF8.GetString(content).Split((char[])null, StringSplitOptions.RemoveEmptyEntries));
+            return text.Length > 120 ? text.Substring(0, 120) + "..." : text;
         }
     }
 }
