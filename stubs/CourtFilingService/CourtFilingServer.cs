@@ -37,6 +37,10 @@ namespace CourtFilingService
                 { "ECFAuthenticateUser", Tuple.Create("UserAuthenticationResponseMessage", (Operation)AuthenticateUser) },
                 { "ECFDetachServiceContact", Tuple.Create("DetachServiceContactResponseMessage", (Operation)DetachServiceContact) },
                 { "ECFAttachServiceContact", Tuple.Create("AttachServiceContactResponseMessage", (Operation)AttachServiceContact) },
+                { "ECFGetServiceInformation", Tuple.Create("ServiceInformationResponseMessage", (Operation)GetServiceInformation) },
+                { "ECFGetFirmServiceContactInformation", Tuple.Create("FirmServiceContactResponseMessage", (Operation)GetFirmServiceContactInformation) },
+                { "ECFGetFirmAttorney", Tuple.Create("FirmAttorneyResponseMessage", (Operation)GetFirmAttorney) },
+                { "ECFGetFirmPaymentAccount", Tuple.Create("FirmPaymentAccountResponseMessage", (Operation)GetFirmPaymentAccount) },
             };
             listener.Prefixes.Add("http://127.0.0.1:" + port + "/");
             listener.Start();
@@ -136,6 +140,49 @@ namespace CourtFilingService
         string Contacts(string trackingID)
         {
             return " (service contacts now: " + string.Join(", ", state.FindCase(trackingID).ServiceContacts.Select(c => c.ID)) + ")";
+        }
+
+        static XElement ElectronicServiceInformation(ServiceContact contact)
+        {
+            return new XElement(Court + "ElectronicServiceInformation", new XElement(Ecf + "ServiceRecipientID", new XElement(Nc + "IdentificationID", contact.ID)));
+        }
+
+        /// <summary>The firm of the filing user who calls, once the user is checked.</summary>
+        Firm CallersFirm(XElement user)
+        {
+            CheckUser(user);
+            return state.FirmOf(UserField(user, "Username"));
+        }
+
+        string GetServiceInformation(XElement message, XElement user, List<XElement> reply)
+        {
+            CheckUser(user);
+            string trackingID = Text(message, "CaseTrackingID");
+            reply.AddRange(state.FindCase(trackingID).ServiceContacts.Select(ElectronicServiceInformation));
+            return "of case " + trackingID + Contacts(trackingID);
+        }
+
+        string GetFirmServiceContactInformation(XElement message, XElement user, List<XElement> reply)
+        {
+            Firm firm = CallersFirm(user);
+            reply.AddRange(firm.ServiceContacts.Select(ElectronicServiceInformation));
+            return firm.Name + ": " + string.Join(", ", firm.ServiceContacts.Select(c => c.ID));
+        }
+
+        string GetFirmAttorney(XElement message, XElement user, List<XElement> reply)
+        {
+            Firm firm = CallersFirm(user);
+            reply.AddRange(firm.Attorneys.Select(a => new XElement(Court + "Attorney",
+                new XElement(Ecf + "PersonName", new XElement(Nc + "PersonGivenName", a.GivenName), new XElement(Nc + "PersonSurName", a.SurName)),
+                new XElement(Ecf + "PersonOtherIdentification", new XElement(Nc + "IdentificationID", a.ID)))));
+            return firm.Name + ": " + string.Join(", ", firm.Attorneys.Select(a => a.ID));
+        }
+
+        string GetFirmPaymentAccount(XElement message, XElement user, List<XElement> reply)
+        {
+            Firm firm = CallersFirm(user);
+            reply.AddRange(firm.PaymentAccounts.Select(a => new XElement(Court + "PaymentAccount", new XElement(Nc + "IdentificationID", a.ID), new XElement(Nc + "IdentificationCategoryText", a.Type))));
+            return firm.Name + ": " + string.Join(", ", firm.PaymentAccounts.Select(a => a.ID));
         }
 
         string AuthenticateUser(XElement message, XElement user, List<XElement> reply)

@@ -3,6 +3,7 @@
 // replacement so that the sample programs can run on this machine.
 using System;
 using System.Collections.Generic;
+using System.Linq;
 using System.Security.Cryptography;
 using System.Text;
 using System.Xml.Linq;
@@ -34,6 +35,30 @@ namespace CourtFilingService
         public readonly List<ServiceContact> ServiceContacts = new List<ServiceContact>();
     }
 
+    /// <summary>An attorney of a firm, named by its identifier (the bar number).</summary>
+    public class Attorney
+    {
+        public string ID;
+        public string GivenName;
+        public string SurName;
+    }
+
+    /// <summary>A payment account of a firm and its type (a credit card, a waiver).</summary>
+    public class PaymentAccount
+    {
+        public string ID;
+        public string Type;
+    }
+
+    /// <summary>A firm with its attorneys, service contacts and payment accounts.</summary>
+    public class Firm
+    {
+        public string Name;
+        public readonly List<Attorney> Attorneys = new List<Attorney>();
+        public readonly List<ServiceContact> ServiceContacts = new List<ServiceContact>();
+        public readonly List<PaymentAccount> PaymentAccounts = new List<PaymentAccount>();
+    }
+
     /// <summary>Filing users with their passwords, and cases by tracking id.</summary>
     public class CourtState
     {
@@ -41,6 +66,9 @@ namespace CourtFilingService
 
         public readonly Dictionary<string, string> Passwords = new Dictionary<string, string>();
         public readonly Dictionary<string, Case> Cases = new Dictionary<string, Case>();
+        public const string NoFirm = "5";
+        // The firm of each filing user, by user name.
+        public readonly Dictionary<string, Firm> Firms = new Dictionary<string, Firm>();
 
         public static CourtState Load(string path)
         {
@@ -59,7 +87,33 @@ namespace CourtFilingService
                 }
                 state.Cases[courtCase.TrackingID] = courtCase;
             }
+            state.LoadFirms(root);
             return state;
+        }
+
+        void LoadFirms(XElement root)
+        {
+            foreach (XElement element in root.Elements("Firm"))
+            {
+                Firm firm = new Firm { Name = (string)element.Attribute("Name") };
+                firm.Attorneys.AddRange(element.Elements("Attorney").Select(a => new Attorney { ID = (string)a.Attribute("ID"), GivenName = (string)a.Attribute("GivenName"), SurName = (string)a.Attribute("SurName") }));
+                firm.ServiceContacts.AddRange(element.Elements("ServiceContact").Select(c => new ServiceContact { ID = (string)c.Attribute("ID") }));
+                firm.PaymentAccounts.AddRange(element.Elements("PaymentAccount").Select(a => new PaymentAccount { ID = (string)a.Attribute("ID"), Type = (string)a.Attribute("Type") }));
+                foreach (XElement user in element.Elements("FilingUser"))
+                {
+                    Firms[(string)user.Attribute("Username")] = firm;
+                }
+            }
+        }
+
+        public Firm FirmOf(string username)
+        {
+            Firm firm;
+            if (!Firms.TryGetValue(username, out firm))
+            {
+                throw new CourtError(NoFirm, username + " belongs to no firm");
+            }
+            return firm;
         }
 
         /// <summary>The hash that AuthenticateUser hands out and later calls send as PasswordHash.</summary>

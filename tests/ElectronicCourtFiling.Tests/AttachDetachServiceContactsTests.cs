@@ -14,10 +14,11 @@ namespace ElectronicCourtFiling.Tests
     /// <summary>
     /// Starts the court service stand-in in this process, with its shipped seed data, on the port that
     /// the program's endpoints name, unless a stand-in is already listening there.
+    /// Static, so that test classes starting side by side check and start it once.
     /// </summary>
     public class CourtServiceFixture
     {
-        public CourtServiceFixture()
+        static CourtServiceFixture()
         {
             int port = new CourtRecordService_4_0Client("CourtRecordService_4_0_cu").Endpoint.Address.Uri.Port;
             try
@@ -44,12 +45,12 @@ namespace ElectronicCourtFiling.Tests
             typeof(AttachDetachServiceContacts).GetMethod(name, BindingFlags.NonPublic | BindingFlags.Static).Invoke(null, null);
         }
 
-        static string ErrorCode(QueryResponseMessageType response)
+        internal static string ErrorCode(QueryResponseMessageType response)
         {
             return response.Error[0].ErrorCode.Value;
         }
 
-        static FilingUser User()
+        internal static FilingUser User()
         {
             return new FilingUser { Username = Filer, Password = Password };
         }

@@ -33,11 +33,8 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord {
     public partial class ExemptionReasonType : TextType1 { }
     public partial class ExtensionType : TextType1 { }
     public partial class FirmAttorneyQueryMessageType : ComplexObjectType { }
-    public partial class FirmAttorneyResponseMessageType : ComplexObjectType { }
     public partial class FirmPaymentAccountQueryMessageType : ComplexObjectType { }
-    public partial class FirmPaymentAccountResponseMessageType : ComplexObjectType { }
     public partial class FirmServiceContactQueryMessageType : ComplexObjectType { }
-    public partial class FirmServiceContactResponseMessageType : ComplexObjectType { }
     public partial class FloorType : TextType1 { }
     public partial class HandlingInstructionsType : TextType1 { }
     public partial class InformationType : TextType1 { }
@@ -87,8 +84,6 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord {
     public partial class RemarksType : TextType1 { }
     public partial class RoomType : TextType1 { }
     public partial class SealingPartyTypeType : TextType1 { }
-    public partial class ServiceInformationQueryMessageType : ComplexObjectType { }
-    public partial class ServiceInformationResponseMessageType : ComplexObjectType { }
     public partial class ShippingMarksType : TextType1 { }
     public partial class SignatureMethodType : TextType1 { }
     public partial class SpecialInstructionsType : TextType1 { }

@@ -207,6 +207,130 @@ namespace Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord {
     [System.SerializableAttribute()]
     [System.Diagnostics.DebuggerStepThroughAttribute()]
     [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:CommonTypes-4.0")]
+    public partial class ElectronicServiceInformationType : ComplexObjectType {
+        
+        private IdentificationType serviceRecipientIDField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute(IsNullable=true, Order=0)]
+        public IdentificationType ServiceRecipientID {
+            get {
+                return this.serviceRecipientIDField;
+            }
+            set {
+                this.serviceRecipientIDField = value;
+                this.RaisePropertyChanged("ServiceRecipientID");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://www.courts.state.mn.us/IS/02")]
+    public partial class ServiceInformationQueryMessageType : ComplexObjectType {
+        
+        private @string caseTrackingIDField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute(IsNullable=true, Order=0)]
+        public @string CaseTrackingID {
+            get {
+                return this.caseTrackingIDField;
+            }
+            set {
+                this.caseTrackingIDField = value;
+                this.RaisePropertyChanged("CaseTrackingID");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://www.courts.state.mn.us/IS/02")]
+    public partial class ServiceInformationResponseMessageType : QueryResponseMessageType {
+        
+        private ElectronicServiceInformationType[] electronicServiceInformationField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute("ElectronicServiceInformation", Order=0)]
+        public ElectronicServiceInformationType[] ElectronicServiceInformation {
+            get {
+                return this.electronicServiceInformationField;
+            }
+            set {
+                this.electronicServiceInformationField = value;
+                this.RaisePropertyChanged("ElectronicServiceInformation");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://www.courts.state.mn.us/IS/02")]
+    public partial class FirmServiceContactResponseMessageType : ServiceInformationResponseMessageType {
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://www.courts.state.mn.us/IS/02")]
+    public partial class FirmAttorneyResponseMessageType : QueryResponseMessageType {
+        
+        private PersonType1[] attorneyField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute("Attorney", Order=0)]
+        public PersonType1[] Attorney {
+            get {
+                return this.attorneyField;
+            }
+            set {
+                this.attorneyField = value;
+                this.RaisePropertyChanged("Attorney");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://www.courts.state.mn.us/IS/02")]
+    public partial class FirmPaymentAccountResponseMessageType : QueryResponseMessageType {
+        
+        private IdentificationType[] paymentAccountField;
+        
+        /// <remarks/>
+        [System.Xml.Serialization.XmlElementAttribute("PaymentAccount", Order=0)]
+        public IdentificationType[] PaymentAccount {
+            get {
+                return this.paymentAccountField;
+            }
+            set {
+                this.paymentAccountField = value;
+                this.RaisePropertyChanged("PaymentAccount");
+            }
+        }
+    }
+    
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.3761.0")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
     [System.Xml.Serialization.XmlTypeAttribute(TypeName="PersonType", Namespace="urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:CommonTypes-4.0")]
     public partial class PersonType1 : ComplexObjectType {
         
