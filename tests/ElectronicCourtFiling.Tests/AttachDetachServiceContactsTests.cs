@@ -13,17 +13,14 @@ namespace ElectronicCourtFiling.Tests
 {
     /// <summary>
     /// Starts the court service stand-in in this process, with its shipped seed data, on the port that
-    /// the program's endpoints name, unless a stand-in is already listening there. Test classes that
-    /// run in parallel each make one: the first starts it, the others find it listening.
+    /// the program's endpoints name, unless a stand-in is already listening there.
+    /// Static, so that test classes starting side by side check and start it once.
     /// </summary>
     public class CourtServiceFixture
     {
-        static readonly object Starting = new object();
-
-        public CourtServiceFixture()
+        static CourtServiceFixture()
         {
             int port = new CourtRecordService_4_0Client("CourtRecordService_4_0_cu").Endpoint.Address.Uri.Port;
-            lock (Starting)
             try
             {
                 using (new TcpClient("127.0.0.1", port))
@@ -48,12 +45,12 @@ namespace ElectronicCourtFiling.Tests
             typeof(AttachDetachServiceContacts).GetMethod(name, BindingFlags.NonPublic | BindingFlags.Static).Invoke(null, null);
         }
 
-        static string ErrorCode(QueryResponseMessageType response)
+        internal static string ErrorCode(QueryResponseMessageType response)
         {
             return response.Error[0].ErrorCode.Value;
         }
 
-        static FilingUser User()
+        internal static FilingUser User()
         {
             return new FilingUser { Username = Filer, Password = Password };
         }
