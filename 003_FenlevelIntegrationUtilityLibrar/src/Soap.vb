@@ -711,10 +711,10 @@ Public Class Soap
         ' document is serialised.
         objXmlSoapEnvelopeDoc.DocumentElement.SetAttribute("xmlns:wsa", strWsaNamespace)
 
-        ' aobjXmlToEndpointReferenceNode is dereferenced here, so it must not be Nothing. Both
+        ' aobjXmlToEndpointReferenceNode may be Nothing, as for a fault with no reply address. Both
         ' ReferenceProperties and ReferenceParameters are accepted whatever the target version.
         ' Their child elements become separate header blocks, placed before every other header.
-        objXmlReferenceParametersNode = aobjXmlToEndpointReferenceNode.SelectSingleNode("*[(local-name(.)='ReferenceProperties') or (local-name(.)='ReferenceParameters')]")
+        If Not aobjXmlToEndpointReferenceNode Is Nothing Then objXmlReferenceParametersNode = aobjXmlToEndpointReferenceNode.SelectSingleNode("*[(local-name(.)='ReferenceProperties') or (local-name(.)='ReferenceParameters')]")
 
         'Reference properties/parameters go in header
         If Not objXmlReferenceParametersNode Is Nothing Then
