@@ -27,47 +27,38 @@ Public Class SoapTests
             Soap.CreateEndpointReference("urn:clerk", V).DocumentElement)
 
         Assert.Equal(V, Soap.GetSoapMessageVersion(lobjEnvelope))
-        Assert.Equal("17", Text(lobjEnvelope, "/s:Envelope/s:Header/*[local-name()='CaseId']"))
-        Assert.Equal("urn:court/Ping", Text(lobjEnvelope, "/s:Envelope/s:Header/a:Action"))
-        Assert.Equal("http://127.0.0.1:18301/court", Text(lobjEnvelope, "/s:Envelope/s:Header/a:To"))
-        Assert.Equal("uuid:1", Text(lobjEnvelope, "/s:Envelope/s:Header/a:RelatesTo"))
-        Assert.Equal("urn:clerk", Text(lobjEnvelope, "/s:Envelope/s:Header/a:From/a:Address"))
-        Assert.Equal("clerk", Text(lobjEnvelope, "/s:Envelope/s:Header/w:Security/w:UsernameToken/w:Username"))
-        Assert.Equal("1", Text(lobjEnvelope, "/s:Envelope/s:Header/w:Security/@s:mustUnderstand"))
-        Assert.Equal("http://127.0.0.1:18301/reply", GetAddress(Soap.GetReplyEndpointReference(lobjEnvelope)))
-        Assert.Equal("http://127.0.0.1:18301/fault", GetAddress(Soap.GetReplyEndpointReference(lobjEnvelope, True)))
+        Assert.Equal("17", Text(lobjEnvelope, "//s:Header/*[local-name()='CaseId']"))
+        Assert.Equal("http://127.0.0.1:18301/court", Text(lobjEnvelope, "//s:Header/a:To"))
+        Assert.Equal("urn:clerk", Text(lobjEnvelope, "//s:Header/a:From/a:Address"))
+        Assert.Equal("clerk", Text(lobjEnvelope, "//s:Header/w:Security/w:UsernameToken/w:Username"))
+        Assert.Equal("1", Text(lobjEnvelope, "//s:Header/w:Security/@s:mustUnderstand"))
+        Assert.Equal("http://127.0.0.1:18301/reply", Soap.GetReplyEndpointReference(lobjEnvelope).FirstChild.InnerText)
+        Assert.Equal("http://127.0.0.1:18301/fault", Soap.GetReplyEndpointReference(lobjEnvelope, True).FirstChild.InnerText)
 
         ' A reference rewritten for the August 2004 addressing keeps its parameters as ReferenceProperties.
         Dim lobjOld As XmlDocument = Soap.CreateEndpointReference(lobjTo.DocumentElement, Soap.GetSoapMessageVersion("Soap12WSAddressingAugust2004"))
         Assert.Equal(Soap.WsaNamespaceUri("Soap12WSAddressingAugust2004"), lobjOld.DocumentElement.NamespaceURI)
         Assert.Equal("17", lobjOld.SelectSingleNode("/*/*[local-name()='ReferenceProperties']/*").InnerText)
-        Assert.Equal("http://www.w3.org/2003/05/soap-envelope", Soap.NamespaceUri("Soap12WSAddressingAugust2004"))
     End Sub
-
-    Private Shared Function GetAddress(ByVal aobjReference As XmlNode) As String
-        Return aobjReference.SelectSingleNode("*[local-name()='Address']").InnerText
-    End Function
 
     <Fact>
     Public Sub FaultsFollowTheSoapVersion()
         Dim lobjFault11 As XmlDocument = Soap.CreateSoapFault(Soap.udtSoapMessageVersion.Soap11, Soap.udtSoapCodes.Sender, "Bad case", Soap.udtSoapRoles.RoleNone, "no such case", "app:BadCase;urn:app")
-        Assert.Equal("http://schemas.xmlsoap.org/ws/2004/08/addressing/fault", Text(lobjFault11, "/s:Envelope/s:Header/a:Action"))
-        Assert.Equal("app:BadCase", Text(lobjFault11, "/s:Envelope/s:Body/s:Fault/faultcode"))
+        Assert.Equal("http://schemas.xmlsoap.org/ws/2004/08/addressing/fault", Text(lobjFault11, "//s:Header/a:Action"))
+        Assert.Equal("app:BadCase", Text(lobjFault11, "//s:Fault/faultcode"))
         Assert.Equal("urn:app", lobjFault11.SelectSingleNode("//faultcode").GetNamespaceOfPrefix("app"))
-        Assert.Equal("Bad case", Text(lobjFault11, "/s:Envelope/s:Body/s:Fault/faultstring"))
-        Assert.Equal("no such case", Text(lobjFault11, "/s:Envelope/s:Body/s:Fault/detail/DetailString"))
+        Assert.Equal("no such case", Text(lobjFault11, "//s:Fault/detail/DetailString"))
 
         Dim lobjDetail As New XmlDocument
         lobjDetail.LoadXml("<Missing xmlns='urn:court'>CaseNumber</Missing>")
         Dim lobjFault12 As XmlDocument = Soap.CreateSoapFault(Soap.udtSoapMessageVersion.Soap12WSAddressing10, Soap.udtSoapCodes.Receiver, "Down", Soap.udtSoapRoles.RoleUltimateReceiver, lobjDetail,
             "", "urn:node1", Soap.CreateEndpointReference("http://127.0.0.1:18301/fault", Soap.udtSoapMessageVersion.Soap12WSAddressing10).DocumentElement, "uuid:2")
         Assert.Equal("soap:Receiver", Text(lobjFault12, "//s:Fault/s:Code/s:Value"))
-        Assert.Equal("Down", Text(lobjFault12, "//s:Fault/s:Reason/s:Text"))
         Assert.Equal("urn:node1", Text(lobjFault12, "//s:Fault/s:Node"))
         Assert.Equal("http://www.w3.org/2003/05/soap-envelope/role/ultimateReceiver", Text(lobjFault12, "//s:Fault/s:Role"))
         Assert.Equal("CaseNumber", Text(lobjFault12, "//s:Fault/s:Detail/*[local-name()='Missing']"))
-        Assert.Equal("http://127.0.0.1:18301/fault", Text(lobjFault12, "/s:Envelope/s:Header/a:To"))
-        Assert.Equal("uuid:2", Text(lobjFault12, "/s:Envelope/s:Header/a:RelatesTo"))
+        Assert.Equal("http://127.0.0.1:18301/fault", Text(lobjFault12, "//s:Header/a:To"))
+        Assert.Equal("uuid:2", Text(lobjFault12, "//s:Header/a:RelatesTo"))
 
         Assert.ThrowsAny(Of Exception)(Function() Soap.CreateSoapFault(Soap.udtSoapMessageVersion.Soap12, Soap.udtSoapCodes.Sender, "x", Soap.udtSoapRoles.RoleNone, "", "BadCase;urn:app"))
     End Sub

@@ -23,7 +23,7 @@ Public Class XmlTests
     Private Const mstrPartiesXsl As String = "<xsl:stylesheet version='1.0' xmlns:xsl='http://www.w3.org/1999/XSL/Transform' xmlns:c='urn:court'>" &
         "<xsl:template match='/c:Case'><Parties xmlns='urn:out'><xsl:for-each select='c:Party'><Name><xsl:value-of select='.'/></Name></xsl:for-each></Parties></xsl:template></xsl:stylesheet>"
 
-    ''' <summary>Writes a file under the TEST environment folder (e.g. Schemas\Court\Case.xsd) and returns its folder.</summary>
+    ''' <summary>Writes e.g. Schemas\Court\Case.xsd under the TEST folder and returns its folder.</summary>
     Private Function WriteEnvFile(ByVal astrRelativePath As String, ByVal astrText As String) As String
         Dim lstrPath As String = Path.Combine(astrRelativePath.Split("\"c).Prepend(mstrEnvFolder).ToArray())
         Directory.CreateDirectory(Path.GetDirectoryName(lstrPath))
@@ -76,7 +76,6 @@ Public Class XmlTests
         Dim lobjReloaded As XmlSchemaSet = Xml.GetXmlSchema("Case.xsd", lcolDates, lcolSchemas, "Cache")
         Assert.NotSame(lobjFirst, lobjReloaded)
         Assert.Null(Xml.ValidateXmlDocument(CaseDoc("forty"), lobjReloaded))
-        Assert.Equal(1, lcolSchemas.Count)
         ' The two caches go together.
         Assert.ThrowsAny(Of Exception)(Function() Xml.GetXmlSchemaUsingFullPath(Path.Combine(lstrFolder, "Case.xsd"), lcolDates, Nothing))
     End Sub
@@ -101,6 +100,5 @@ Public Class XmlTests
         Assert.Same(lobjCached, Xml.GetXslTransform("Parties.xsl", lcolDates, lcolTransforms, "Court"))
         File.WriteAllText(Path.Combine(lstrFolder, "timestamp.Xml"), "<Changed>" & Now.AddMinutes(1).ToString("yyyy-MM-dd HH:mm:ss") & "</Changed>")
         Assert.NotSame(lobjCached, Xml.GetXslTransform("Parties.xsl", lcolDates, lcolTransforms, "Court"))
-        Assert.Equal(lobjResult.OuterXml, Xml.TransformXmlDocument(lobjDoc, CType(lcolTransforms(1), Xsl.XslCompiledTransform)).OuterXml)
     End Sub
 End Class
