@@ -96,9 +96,9 @@ Public Class Email
             strCC = strDevSupportEmailCC
         Else
             ' Any value other than Technical or Development lands here, so both groups receive the
-            ' mail. An empty half leaves a stray separator.
-            strTo = strAdminEmail & ";" & strDevSupportEmail
-            strCC = strAdminEmailCC & ";" & strDevSupportEmailCC
+            ' mail. The separator is trimmed where a half is empty.
+            strTo = (strAdminEmail & ";" & strDevSupportEmail).Trim(";"c)
+            strCC = (strAdminEmailCC & ";" & strDevSupportEmailCC).Trim(";"c)
         End If
 
         ' The looked-up CC goes to the CC parameter; no BCC is set on this path.
@@ -218,11 +218,12 @@ Public Class Email
         End If
 
         'create smtpClient object, load server name, send the message
-        Dim Smtp_Client As New SmtpClient
-        Smtp_Client.Host = lstrSmtpServer
-        ' The message is never disposed here, so attachment streams stay open for the caller to
-        ' close.
-        Smtp_Client.Send(lobjMailMsg)
+        Using Smtp_Client As New SmtpClient
+            Smtp_Client.Host = lstrSmtpServer
+            ' The message is never disposed here, so attachment streams stay open for the caller to
+            ' close. The client is disposed, which ends its connection to the server.
+            Smtp_Client.Send(lobjMailMsg)
+        End Using
 
         lobjMailMsg = Nothing
     End Sub

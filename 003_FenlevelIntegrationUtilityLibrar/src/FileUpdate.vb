@@ -20,13 +20,13 @@ Public Class FileUpdate
         ByVal astrCenterStampText() As String, _
         ByVal astrRightStampText() As String, ByVal aintFontSize As Integer) As MemoryStream
 
-        ' Left as "" when the array is Nothing, so that column is skipped by the string
+        ' Left as "" when the array is Nothing or empty, so that column is skipped by the string
         ' overload.
         Dim lstrLeftStampText As String = ""
         Dim lstrCenterStampText As String = ""
         Dim lstrRightStampText As String = ""
 
-        If Not astrLeftStampText Is Nothing Then
+        If Not astrLeftStampText Is Nothing AndAlso astrLeftStampText.Length > 0 Then
             For Each lstrText As String In astrLeftStampText
                 lstrLeftStampText += lstrText & vbCrLf
             Next
@@ -35,14 +35,14 @@ Public Class FileUpdate
             lstrLeftStampText = Mid(lstrLeftStampText, 1, Len(lstrLeftStampText) - 2)
         End If
 
-        If Not astrCenterStampText Is Nothing Then
+        If Not astrCenterStampText Is Nothing AndAlso astrCenterStampText.Length > 0 Then
             For Each lstrText As String In astrCenterStampText
                 lstrCenterStampText += lstrText & vbCrLf
             Next
             lstrCenterStampText = Mid(lstrCenterStampText, 1, Len(lstrCenterStampText) - 2)
         End If
 
-        If Not astrRightStampText Is Nothing Then
+        If Not astrRightStampText Is Nothing AndAlso astrRightStampText.Length > 0 Then
             For Each lstrText As String In astrRightStampText
                 lstrRightStampText += lstrText & vbCrLf
             Next
@@ -78,21 +78,21 @@ Public Class FileUpdate
         Dim lstrCenterStampText As String = ""
         Dim lstrRightStampText As String = ""
 
-        If Not astrLeftStampText Is Nothing Then
+        If Not astrLeftStampText Is Nothing AndAlso astrLeftStampText.Length > 0 Then
             For Each lstrText As String In astrLeftStampText
                 lstrLeftStampText += lstrText & vbCrLf
             Next
             lstrLeftStampText = Mid(lstrLeftStampText, 1, Len(lstrLeftStampText) - 2)
         End If
 
-        If Not astrCenterStampText Is Nothing Then
+        If Not astrCenterStampText Is Nothing AndAlso astrCenterStampText.Length > 0 Then
             For Each lstrText As String In astrCenterStampText
                 lstrCenterStampText += lstrText & vbCrLf
             Next
             lstrCenterStampText = Mid(lstrCenterStampText, 1, Len(lstrCenterStampText) - 2)
         End If
 
-        If Not astrRightStampText Is Nothing Then
+        If Not astrRightStampText Is Nothing AndAlso astrRightStampText.Length > 0 Then
             For Each lstrText As String In astrRightStampText
                 lstrRightStampText += lstrText & vbCrLf
             Next
@@ -145,21 +145,21 @@ Public Class FileUpdate
         ' Invalid Base64 throws FormatException here, before any file is written.
         lbytPdf = System.Convert.FromBase64String(astrEncodedPdf)
 
-        If Not astrLeftStampText Is Nothing Then
+        If Not astrLeftStampText Is Nothing AndAlso astrLeftStampText.Length > 0 Then
             For Each lstrText As String In astrLeftStampText
                 lstrLeftStampText += lstrText & vbCrLf
             Next
             lstrLeftStampText = Mid(lstrLeftStampText, 1, Len(lstrLeftStampText) - 2)
         End If
 
-        If Not astrCenterStampText Is Nothing Then
+        If Not astrCenterStampText Is Nothing AndAlso astrCenterStampText.Length > 0 Then
             For Each lstrText As String In astrCenterStampText
                 lstrCenterStampText += lstrText & vbCrLf
             Next
             lstrCenterStampText = Mid(lstrCenterStampText, 1, Len(lstrCenterStampText) - 2)
         End If
 
-        If Not astrRightStampText Is Nothing Then
+        If Not astrRightStampText Is Nothing AndAlso astrRightStampText.Length > 0 Then
             For Each lstrText As String In astrRightStampText
                 lstrRightStampText += lstrText & vbCrLf
             Next
@@ -501,6 +501,8 @@ Public Class FileUpdate
             lobjStamp.Close()
             ' The stamper leaves its output stream open, and the file is reopened below.
             lobjStampedFileStream.Close()
+            ' The input is read by now, and its temp file is deleted below.
+            lobjFileStream.Close()
 
 
             'Get sign information 
@@ -539,7 +541,7 @@ Public Class FileUpdate
 
 
             tf.DateFormat = "dd/MM/yyyy"
-            tf.TimeFormat = "hh:mm:ss"
+            tf.TimeFormat = "HH:mm:ss"
             tf.ExtTimeFormat = SAPILib.SAPI_ENUM_EXTENDED_TIME_FORMAT.SAPI_ENUM_EXTENDED_TIME_FORMAT_GMT
             ofs.TimeFormat = tf
             'Sign document with Approved signature

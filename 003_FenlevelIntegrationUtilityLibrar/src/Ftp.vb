@@ -55,15 +55,18 @@ Public Class Ftp
 
 		objFileDataStream = New MemoryStream
 		' The loop ends only after a zero-length read, and writing that empty chunk changes
-		' nothing.
-		Do
-			intLength = objResponseStream.Read(bytBuffer, 0, bytBuffer.Length)
-			objFileDataStream.Write(bytBuffer, 0, intLength)
-		Loop While intLength <> 0
+		' nothing. The response is closed even when a read fails.
+		Try
+			Do
+				intLength = objResponseStream.Read(bytBuffer, 0, bytBuffer.Length)
+				objFileDataStream.Write(bytBuffer, 0, intLength)
+			Loop While intLength <> 0
+		Finally
+			objResponseStream.Close()
+			objResponse.Close()
+		End Try
 
-		objResponseStream.Close()
 		objFileDataStream.Flush()
-		objResponse.Close()
 		objResponseStream.Dispose()
 
 		' The position is rewound so the caller reads from the start. The caller owns the returned
@@ -140,14 +143,17 @@ Public Class Ftp
 		objResponseStream = objResponse.GetResponseStream()
 
 		objFileDataStream = New MemoryStream
-		Do
-			intLength = objResponseStream.Read(bytBuffer, 0, bytBuffer.Length)
-			objFileDataStream.Write(bytBuffer, 0, intLength)
-		Loop While intLength <> 0
+		Try
+			Do
+				intLength = objResponseStream.Read(bytBuffer, 0, bytBuffer.Length)
+				objFileDataStream.Write(bytBuffer, 0, intLength)
+			Loop While intLength <> 0
+		Finally
+			objResponseStream.Close()
+			objResponse.Close()
+		End Try
 
-		objResponseStream.Close()
 		objFileDataStream.Flush()
-		objResponse.Close()
 		objResponseStream.Dispose()
 
 		objFileDataStream.Position = 0
@@ -187,9 +193,6 @@ Public Class Ftp
 			End If
 		End If
 
-		' The local file is created before the download starts.
-		objFileDataStream = New FileStream(astrOutputPath, FileMode.CreateNew)
-
 		objRequest = DirectCast(WebRequest.Create(aobjFromUri), FtpWebRequest)
 		objRequest.Credentials = objCredentials
 		objRequest.KeepAlive = False
@@ -205,6 +208,10 @@ Public Class Ftp
 
 		objResponse = DirectCast(objRequest.GetResponse(), FtpWebResponse)
 		objResponseStream = objResponse.GetResponseStream()
+
+		' The local file is created once the server has answered, so a refused login or a missing
+		' file leaves none behind.
+		objFileDataStream = New FileStream(astrOutputPath, FileMode.CreateNew)
 
 		intLength = objResponseStream.Read(bytBuffer, 0, 4096)
 		Do While intLength > 0
@@ -292,6 +299,7 @@ Public Class Ftp
 		objStream.Close()
 
 		objResponse = DirectCast(objRequest.GetResponse(), FtpWebResponse)
+		objResponse.Close()
 
 	End Sub
 
@@ -353,51 +361,57 @@ Public Class Ftp
 			End If
 		End Try
 
-		' Write the file stream to disk
-		FileSystem.SaveFile(New Uri(strTempDir & "\" & strTempFile), aobjFileMemStream, True)
+		' The temp files hold the password, so they are deleted whatever happens from here on.
+		Try
+			' Write the file stream to disk
+			FileSystem.SaveFile(New Uri(strTempDir & "\" & strTempFile), aobjFileMemStream, True)
 
-		' Create the FTP Script to execute
-		strScript = "OPEN " & aobjUri.Host & " " & aobjUri.Port & vbCrLf &
-			astrUser & vbCrLf &
-			astrPassword & vbCrLf &
-			"LITERAL SITE LRECL=" & aintLogicalRecordLength & " RECFM=" & astrRecForm & vbCrLf &
-			"PUT " & strTempDir & "\" & strTempFile & " " & Mid(aobjUri.LocalPath & vbCrLf, 2) &
-			"Bye"
-		FileSystem.SaveFile(New Uri(strTempDir & "\" & strTempFile & ".txt"), strScript, True)
+			' Create the FTP Script to execute
+			strScript = "OPEN " & aobjUri.Host & " " & aobjUri.Port & vbCrLf &
+				astrUser & vbCrLf &
+				astrPassword & vbCrLf &
+				"LITERAL SITE LRECL=" & aintLogicalRecordLength & " RECFM=" & astrRecForm & vbCrLf &
+				"PUT " & strTempDir & "\" & strTempFile & " " & Mid(aobjUri.LocalPath & vbCrLf, 2) &
+				"Bye"
+			FileSystem.SaveFile(New Uri(strTempDir & "\" & strTempFile & ".txt"), strScript, True)
 
-		' The command-line client reads the script given by -s, which opens the host, sends user
-		' and password, sets LRECL and RECFM through SITE, and puts the temp file under the remote
-		' path without its leading "/".
-		strBatchFile = "FTP -s:" & strTempDir & "\" & strTempFile & ".txt"
-		FileSystem.SaveFile(New Uri(strTempDir & "\" & strTempFile & ".bat"), strBatchFile, True)
+			' The command-line client reads the script given by -s, which opens the host, sends user
+			' and password, sets LRECL and RECFM through SITE, and puts the temp file under the remote
+			' path without its leading "/".
+			strBatchFile = "FTP -s:" & strTempDir & "\" & strTempFile & ".txt"
+			FileSystem.SaveFile(New Uri(strTempDir & "\" & strTempFile & ".bat"), strBatchFile, True)
 
-		objp = New Process
-		objpi = New ProcessStartInfo
-		objpi.WindowStyle = ProcessWindowStyle.Hidden
-		objpi.FileName = "cmd.exe"
-		objpi.Arguments = "/c " & strTempDir & "\" & strTempFile & ".bat"
-		objpi.RedirectStandardOutput = True
-		objpi.RedirectStandardError = True
-		objpi.UseShellExecute = False
+			objp = New Process
+			objpi = New ProcessStartInfo
+			objpi.WindowStyle = ProcessWindowStyle.Hidden
+			objpi.FileName = "cmd.exe"
+			objpi.Arguments = "/c " & strTempDir & "\" & strTempFile & ".bat"
+			objpi.RedirectStandardOutput = True
+			objpi.RedirectStandardError = True
+			objpi.UseShellExecute = False
 
-		objp.StartInfo = objpi
-		objp.Start()
-		' The client's exit code is not checked. Its output only goes to the log, and success is
-		' decided by the listing below.
-		objp.WaitForExit()
+			objp.StartInfo = objpi
+			objp.Start()
 
-		objStreamReaderStdOutput = objp.StandardOutput
-		objStreamReaderStdError = objp.StandardError
-		objBatchResult = "STD_OUT:" & vbCrLf & objStreamReaderStdOutput.ReadToEnd() & vbCrLf & "STD_ERR:" & vbCrLf & objStreamReaderStdError.ReadToEnd()
-		File.WriteAllText(strLogPath, objBatchResult)
-		objStreamReaderStdError.Close()
-		objStreamReaderStdOutput.Close()
-		objp.Close()
+			' Both outputs are read while the client runs, so it never waits on a full pipe.
+			objStreamReaderStdOutput = objp.StandardOutput
+			objStreamReaderStdError = objp.StandardError
+			Dim objStdErrorText As Threading.Tasks.Task(Of String) = objStreamReaderStdError.ReadToEndAsync()
+			objBatchResult = "STD_OUT:" & vbCrLf & objStreamReaderStdOutput.ReadToEnd() & vbCrLf & "STD_ERR:" & vbCrLf & objStdErrorText.Result
+			' The client's exit code is not checked. Its output only goes to the log, and success is
+			' decided by the listing below.
+			objp.WaitForExit()
+			File.WriteAllText(strLogPath, objBatchResult)
+			objStreamReaderStdError.Close()
+			objStreamReaderStdOutput.Close()
+			objp.Close()
 
-		' Delete the temp files
-		Kill(strTempDir & "\" & strTempFile & ".bat")
-		Kill(strTempDir & "\" & strTempFile & ".txt")
-		Kill(strTempDir & "\" & strTempFile)
+		Finally
+			' Delete the temp files
+			File.Delete(strTempDir & "\" & strTempFile & ".bat")
+			File.Delete(strTempDir & "\" & strTempFile & ".txt")
+			File.Delete(strTempDir & "\" & strTempFile)
+		End Try
 
 		' Check to see if the file was put as expected
 		objResults = GetDirectoryListing(aobjUri, astrUser, astrPassword)
@@ -618,23 +632,28 @@ Public Class Ftp
 			objStream = objRequest.GetRequestStream()
 			strLastMethodExecuted = "GetRequestStream"
 
-			aobjFileMemStream.Position = 0
-			strLastMethodExecuted = "Position = 0"
+			' The request stream is closed even when a read or write fails.
+			Try
+				aobjFileMemStream.Position = 0
+				strLastMethodExecuted = "Position = 0"
 
-			Do
-				intLength = aobjFileMemStream.Read(bytBuffer, 0, bytBuffer.Length)
-				strLastMethodExecuted = "Do Read"
+				Do
+					intLength = aobjFileMemStream.Read(bytBuffer, 0, bytBuffer.Length)
+					strLastMethodExecuted = "Do Read"
 
-				objStream.Write(bytBuffer, 0, intLength)
-				strLastMethodExecuted = "Do Write"
-			Loop While intLength <> 0
-			strLastMethodExecuted = "Loop Until"
+					objStream.Write(bytBuffer, 0, intLength)
+					strLastMethodExecuted = "Do Write"
+				Loop While intLength <> 0
+				strLastMethodExecuted = "Loop Until"
 
-			objStream.Close()
+			Finally
+				objStream.Close()
+			End Try
 			strLastMethodExecuted = "Stream Close"
 
 			objResponse = DirectCast(objRequest.GetResponse(), FtpWebResponse)
 			strLastMethodExecuted = "GetResponse"
+			objResponse.Close()
 
 		Catch ex As Exception
 			' The whole upload is retried by re-entering this method with the count raised by one,

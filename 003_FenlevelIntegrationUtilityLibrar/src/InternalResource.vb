@@ -37,6 +37,7 @@ Public Class InternalResource
             lstrEncryptedInputString = Xml.SerializeObject(lobjGetQueuePropertiesRequestMessage).OuterXml
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
             Dim lstrResults As String = lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString)
+            lobjInternalResourceServiceClient.Close()
             lstrDecryptedInputString = Security.DecryptText(lstrResults, KEY)
 
             lobjXmlResponseMessage = DirectCast(Xml.DeSerializeXmlToType(lstrDecryptedInputString, GetType(InternalResourceSr.XmlResponseMessage)), InternalResourceSr.XmlResponseMessage)
@@ -77,6 +78,7 @@ Public Class InternalResource
             lstrEncryptedInputString = Xml.SerializeObject(lobjGetEditResultRequestMessage).OuterXml
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
             Dim lstrResults As String = lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString)
+            lobjInternalResourceServiceClient.Close()
             lstrDecryptedInputString = Security.DecryptText(lstrResults, KEY)
 
             lobjXmlResponseMessage = DirectCast(Xml.DeSerializeXmlToType(lstrDecryptedInputString, GetType(InternalResourceSr.XmlResponseMessage)), InternalResourceSr.XmlResponseMessage)
@@ -120,6 +122,7 @@ Public Class InternalResource
             lstrEncryptedInputString = Xml.SerializeObject(lobjGetEditResultsRequestMessage).OuterXml
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
             Dim lstrResults As String = lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString)
+            lobjInternalResourceServiceClient.Close()
             lstrDecryptedInputString = Security.DecryptText(lstrResults, KEY)
 
             lobjXmlResponseMessage = DirectCast(Xml.DeSerializeXmlToType(lstrDecryptedInputString, GetType(InternalResourceSr.XmlResponseMessage)), InternalResourceSr.XmlResponseMessage)
@@ -165,6 +168,7 @@ Public Class InternalResource
             lstrEncryptedInputString = Xml.SerializeObject(lobjExecuteSqlScalarRequestMessage).OuterXml
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
             Dim lstrResults As String = lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString)
+            lobjInternalResourceServiceClient.Close()
             lstrDecryptedInputString = Security.DecryptText(lstrResults, KEY)
 
             lobjStringResponseMessage = DirectCast(Xml.DeSerializeXmlToType(lstrDecryptedInputString, GetType(InternalResourceSr.StringResponseMessage)), InternalResourceSr.StringResponseMessage)
@@ -206,6 +210,7 @@ Public Class InternalResource
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
 
             lobjXmlResponseMessage = DirectCast(Xml.DeSerializeXmlToType(Security.DecryptText(lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString), KEY), GetType(InternalResourceSr.XmlResponseMessage)), InternalResourceSr.XmlResponseMessage)
+            lobjInternalResourceServiceClient.Close()
             If lobjXmlResponseMessage.ResponseXml Is Nothing Then
                 Return Nothing
             Else
@@ -244,6 +249,7 @@ Public Class InternalResource
             lstrEncryptedInputString = Xml.SerializeObject(lobjExecuteSqlStoredProcedureRequestMessage).OuterXml
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
             Dim lstrResults As String = lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString)
+            lobjInternalResourceServiceClient.Close()
             lstrDecryptedInputString = Security.DecryptText(lstrResults, KEY)
 
             lobjXmlResponseMessage = DirectCast(Xml.DeSerializeXmlToType(lstrDecryptedInputString, GetType(InternalResourceSr.XmlResponseMessage)), InternalResourceSr.XmlResponseMessage)
@@ -283,6 +289,7 @@ Public Class InternalResource
             lstrEncryptedInputString = Xml.SerializeObject(lobjGetFileRequestMessage).OuterXml
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
             Dim lstrResults As String = lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString)
+            lobjInternalResourceServiceClient.Close()
             lstrDecryptedInputString = Security.DecryptText(lstrResults, KEY)
             lobjStringResponseMessage = DirectCast(Xml.DeSerializeXmlToType(lstrDecryptedInputString, GetType(InternalResourceSr.StringResponseMessage)), InternalResourceSr.StringResponseMessage)
             Return lobjStringResponseMessage.Value
@@ -311,12 +318,15 @@ Public Class InternalResource
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
 
             lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString)
+            lobjInternalResourceServiceClient.Close()
         End Sub
 
         Public Shared Sub PutFile(ByVal aobjFileMemoryStream As MemoryStream, ByVal astrUncFilePath As String, ByVal astrUserID As String, ByVal astrPassword As String)
 
             Dim lobjFileMemoryBinaryReader As New BinaryReader(aobjFileMemoryStream)
             Dim lbytFileBytes(CInt(aobjFileMemoryStream.Length) - 1) As Byte
+            ' The whole stream is sent, wherever the caller left its position.
+            aobjFileMemoryStream.Position = 0
             lobjFileMemoryBinaryReader.Read(lbytFileBytes, 0, CInt(aobjFileMemoryStream.Length))
 
             PutFile(Convert.ToBase64String(lbytFileBytes), astrUncFilePath, astrUserID, astrPassword)
@@ -368,6 +378,7 @@ Public Class InternalResource
             lstrEncryptedInputString = Xml.SerializeObject(lobjFileExistsRequestMessage).OuterXml
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
             Dim lstrResults As String = lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString)
+            lobjInternalResourceServiceClient.Close()
             lstrDecryptedInputString = Security.DecryptText(lstrResults, KEY)
             lobjBooleanResponseMessage = DirectCast(Xml.DeSerializeXmlToType(lstrDecryptedInputString, GetType(InternalResourceSr.BooleanResponseMessage)), InternalResourceSr.BooleanResponseMessage)
             Return lobjBooleanResponseMessage.BooleanValue
@@ -396,6 +407,7 @@ Public Class InternalResource
             lstrEncryptedInputString = Xml.SerializeObject(lobjFolderExistsRequestMessage).OuterXml
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
             Dim lstrResults As String = lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString)
+            lobjInternalResourceServiceClient.Close()
             lstrDecryptedInputString = Security.DecryptText(lstrResults, KEY)
             lobjBooleanResponseMessage = DirectCast(Xml.DeSerializeXmlToType(lstrDecryptedInputString, GetType(InternalResourceSr.BooleanResponseMessage)), InternalResourceSr.BooleanResponseMessage)
             Return lobjBooleanResponseMessage.BooleanValue
@@ -423,6 +435,7 @@ Public Class InternalResource
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
 
             lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString)
+            lobjInternalResourceServiceClient.Close()
         End Sub
 
         Public Shared Sub DeleteFile(ByVal astrPath As String, ByVal astrUserID As String, ByVal astrPassword As String)
@@ -460,6 +473,7 @@ Public Class InternalResource
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
 
             lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString)
+            lobjInternalResourceServiceClient.Close()
         End Sub
     End Class
 
@@ -490,6 +504,7 @@ Public Class InternalResource
             lstrEncryptedInputString = Security.EncryptText(lstrEncryptedInputString, KEY)
 
             lstrReturnXml = Security.DecryptText(lobjInternalResourceServiceClient.ProcessMessage(lstrEncryptedInputString), KEY)
+            lobjInternalResourceServiceClient.Close()
             If lstrReturnXml.Trim.Length = 0 Then
                 Throw New Exception("Account Not Found")
             Else

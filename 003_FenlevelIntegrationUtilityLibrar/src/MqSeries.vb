@@ -102,57 +102,61 @@ Public Class MqSeries
         ' GetOutputQueue fills lobjQueueManager through its ByRef parameter. The Close and
         ' Disconnect at the end act on that manager.
         Dim lobjQueue As MQQueue = GetOutputQueue(astrQueueName, astrQueueManager, lobjQueueManager, astrChannel, astrConName, ablnKeepAlive, 0, astrRemoteQueueManager)
-        Dim lobjQueueOptions As MQPutMessageOptions = New MQPutMessageOptions
-        Dim lobjMessage As MQMessage = New MQMessage
+        ' The queue and the connection are released also when the put fails or is refused.
+        Try
+            Dim lobjQueueOptions As MQPutMessageOptions = New MQPutMessageOptions
+            Dim lobjMessage As MQMessage = New MQMessage
 
-        ' Setting identity context is what lets ApplicationIdData go out with the message. With no
-        ' syncpoint, the put is not held in a unit of work waiting for a commit.
-        lobjQueueOptions.Options = MQC.MQPMO_SET_IDENTITY_CONTEXT Or MQC.MQPMO_NO_SYNCPOINT
+            ' Setting identity context is what lets ApplicationIdData go out with the message. With no
+            ' syncpoint, the put is not held in a unit of work waiting for a commit.
+            lobjQueueOptions.Options = MQC.MQPMO_SET_IDENTITY_CONTEXT Or MQC.MQPMO_NO_SYNCPOINT
 
-        ' Message priorities are limited to 0 through 9.
-        If aintPriority < 0 Or aintPriority > 9 Then
-            Throw New Exception("Invalid priority.  Only values 0 - 9 are allowed")
-        End If
+            ' Message priorities are limited to 0 through 9.
+            If aintPriority < 0 Or aintPriority > 9 Then
+                Throw New Exception("Invalid priority.  Only values 0 - 9 are allowed")
+            End If
 
-        lobjMessage.Format = MQC.MQFMT_STRING
-        lobjMessage.Priority = aintPriority
+            lobjMessage.Format = MQC.MQFMT_STRING
+            lobjMessage.Priority = aintPriority
 
-        If ablnReply Then
-            lobjMessage.MessageType = MQC.MQMT_REPLY
-        Else
-            lobjMessage.MessageType = 8   ' Means no reply required
-        End If
-        If ablnPersistant Then
-            lobjMessage.Persistence = MQC.MQPER_PERSISTENT
-        Else
-            lobjMessage.Persistence = MQC.MQPER_NOT_PERSISTENT
-        End If
-        lobjMessage.CharacterSet = 1208
+            If ablnReply Then
+                lobjMessage.MessageType = MQC.MQMT_REPLY
+            Else
+                lobjMessage.MessageType = 8   ' Means no reply required
+            End If
+            If ablnPersistant Then
+                lobjMessage.Persistence = MQC.MQPER_PERSISTENT
+            Else
+                lobjMessage.Persistence = MQC.MQPER_NOT_PERSISTENT
+            End If
+            lobjMessage.CharacterSet = 1208
 
-        If Len(astrApplicationIdentityData) > 0 Then
-            ' "ABC" gets 29 spaces, making 32 characters. A value longer than 32 characters gives
-            ' Left a negative length, and it throws.
-            astrApplicationIdentityData &= Left("                                ", 32 - Len(astrApplicationIdentityData)) ' pad out to 32 char w spaces. non pad values can cause problems (only effects accp)
-            lobjMessage.ApplicationIdData = astrApplicationIdentityData
-        End If
+            If Len(astrApplicationIdentityData) > 0 Then
+                ' "ABC" gets 29 spaces, making 32 characters. A value longer than 32 characters gives
+                ' Left a negative length, and it throws.
+                astrApplicationIdentityData &= Left("                                ", 32 - Len(astrApplicationIdentityData)) ' pad out to 32 char w spaces. non pad values can cause problems (only effects accp)
+                lobjMessage.ApplicationIdData = astrApplicationIdentityData
+            End If
 
-        If astrCorrelationID.Length > 0 Then
-            ' A correlation id that cannot be parsed as hex is dropped, and the message is still
-            ' sent.
-            Try
-                lobjMessage.CorrelationId = ConvertStringToMessageID(astrCorrelationID)
-            Catch ex As Exception
-                ' just leave it blank
-            End Try
-        End If
+            If astrCorrelationID.Length > 0 Then
+                ' A correlation id that cannot be parsed as hex is dropped, and the message is still
+                ' sent.
+                Try
+                    lobjMessage.CorrelationId = ConvertStringToMessageID(astrCorrelationID)
+                Catch ex As Exception
+                    ' just leave it blank
+                End Try
+            End If
 
 
-        lobjMessage.WriteString(astrMessageBody)
+            lobjMessage.WriteString(astrMessageBody)
 
-        lobjQueue.Put(lobjMessage, lobjQueueOptions)
-        lobjQueue.Close()
-        lobjQueueManager.Close()
-        lobjQueueManager.Disconnect()
+            lobjQueue.Put(lobjMessage, lobjQueueOptions)
+        Finally
+            lobjQueue.Close()
+            lobjQueueManager.Close()
+            lobjQueueManager.Disconnect()
+        End Try
 
     End Sub
 
@@ -180,31 +184,41 @@ Public Class MqSeries
         ' Access Request Queue For Put operation
         Dim lobjRequestQueue As MQQueue = GetOutputQueue(astrRequestQueueName, astrQueueManager, lobjQueueManager, astrChannel, astrConName, ablnKeepAlive)
 
-        ' Access Reply Queue For Get operation
-        Dim lobjReplyQueue As MQQueue = lobjQueueManager.AccessQueue(astrReplyQueueName, MQC.MQOO_INPUT_SHARED Or MQC.MQOO_FAIL_IF_QUIESCING)
+        Dim lobjReplyQueue As MQQueue = Nothing
+        Try
+            ' Access Reply Queue For Get operation
+            lobjReplyQueue = lobjQueueManager.AccessQueue(astrReplyQueueName, MQC.MQOO_INPUT_SHARED Or MQC.MQOO_FAIL_IF_QUIESCING)
 
-        'Create message and set properties(MQMessage)
-        lobjPutQueueOptions.Options = MQC.MQPMO_SET_IDENTITY_CONTEXT Or MQC.MQPMO_NO_SYNCPOINT
+            'Create message and set properties(MQMessage)
+            lobjPutQueueOptions.Options = MQC.MQPMO_SET_IDENTITY_CONTEXT Or MQC.MQPMO_NO_SYNCPOINT
 
-        lobjMessage.Format = MQC.MQFMT_STRING
-        lobjMessage.MessageType = MQMT_REQUEST
-        lobjMessage.Persistence = MQC.MQPER_PERSISTENT
-        lobjMessage.CharacterSet = 1208
+            lobjMessage.Format = MQC.MQFMT_STRING
+            lobjMessage.MessageType = MQMT_REQUEST
+            lobjMessage.Persistence = MQC.MQPER_PERSISTENT
+            lobjMessage.CharacterSet = 1208
 
-        If Len(astrApplicationIdentityData) > 0 Then
-            astrApplicationIdentityData &= Left("                                ", 32 - Len(astrApplicationIdentityData)) ' pad out to 32 char w spaces. non pad values can cause problems (only effects accp)
-            lobjMessage.ApplicationIdData = astrApplicationIdentityData
-        End If
-        lobjMessage.WriteString(astrMessageBody)
-        ' The responder must send its reply to this queue and copy the request's MessageId into
-        ' the reply's CorrelationId, or the get below never matches.
-        lobjMessage.ReplyToQueueManagerName = astrQueueManager
-        lobjMessage.ReplyToQueueName = astrReplyQueueName
-        ' 30 seconds becomes 300.
-        lobjMessage.Expiry = aintExpirySeconds * 10   ' tenths of second
+            If Len(astrApplicationIdentityData) > 0 Then
+                astrApplicationIdentityData &= Left("                                ", 32 - Len(astrApplicationIdentityData)) ' pad out to 32 char w spaces. non pad values can cause problems (only effects accp)
+                lobjMessage.ApplicationIdData = astrApplicationIdentityData
+            End If
+            lobjMessage.WriteString(astrMessageBody)
+            ' The responder must send its reply to this queue and copy the request's MessageId into
+            ' the reply's CorrelationId, or the get below never matches.
+            lobjMessage.ReplyToQueueManagerName = astrQueueManager
+            lobjMessage.ReplyToQueueName = astrReplyQueueName
+            ' 30 seconds becomes 300.
+            lobjMessage.Expiry = aintExpirySeconds * 10   ' tenths of second
 
-        ' Put message on Request Queue
-        lobjRequestQueue.Put(lobjMessage, lobjPutQueueOptions)
+            ' Put message on Request Queue
+            lobjRequestQueue.Put(lobjMessage, lobjPutQueueOptions)
+        Catch ex As Exception
+            ' The request queue and the connection are released before the error goes on.
+            If Not lobjReplyQueue Is Nothing Then lobjReplyQueue.Close()
+            lobjRequestQueue.Close()
+            lobjQueueManager.Close()
+            lobjQueueManager.Disconnect()
+            Throw
+        End Try
 
         'Read the answer on Reply Queue
         lobjReadQueueOptions.Options = MQC.MQGMO_WAIT Or MQC.MQGMO_NO_SYNCPOINT Or MQC.MQGMO_FAIL_IF_QUIESCING
@@ -250,7 +264,7 @@ Public Class MqSeries
     ''' and tries again, up to 10 reconnects and 11 gets in total. The same message and options are
     ''' reused, so the correlation id and wait interval carry over.
     ''' </summary>
-    Private Shared Function GetCorrelatedReply(ByVal aobjReplyQueue As MQQueue, ByVal aobjQMgr As MQQueueManager, ByVal aobjRepMsg As MQMessage, _
+    Private Shared Function GetCorrelatedReply(ByRef aobjReplyQueue As MQQueue, ByRef aobjQMgr As MQQueueManager, ByVal aobjRepMsg As MQMessage, _
                                              ByVal aobjGetOpts As MQGetMessageOptions, ByVal astrQueueManager As String, astrChannel As String, _
                                              astrConName As String, ByVal ablnKeepAlive As Boolean, _
                                              Optional ByVal aintRetryCount As Integer = 0) As MQMessage
@@ -268,7 +282,14 @@ Public Class MqSeries
                     ' The reconnect passes retry count 1 to GetQueueManager, so each connect
                     ' attempt waits one second first.
                     ProgramExecution.LogApplicationEvent("Attempting to reconnect: RetryCount=" & aintRetryCount & " : " & ex.Message & ControlChars.NewLine & "GetCorrelatedReply", EventLogEntryType.Warning, "")
-                    'Grab new Qmanager and new Replyqueue using existing Correlation ID of the request
+                    'Drop the old connection, then grab new Qmanager and new Replyqueue using existing Correlation ID of the request.
+                    'Both come back to the caller through the ByRef parameters, so the caller closes the new ones.
+                    Try
+                        aobjQMgr.Disconnect()
+                        aobjQMgr.Close()
+                    Catch exDisconnect As Exception
+                        ' A broken connection may refuse to disconnect; the new one is made all the same.
+                    End Try
                     aobjQMgr = GetQueueManager(astrQueueManager, astrChannel, astrConName, ablnKeepAlive, 1)
                     aobjReplyQueue = aobjQMgr.AccessQueue(aobjReplyQueue.Name, MQC.MQOO_INPUT_SHARED Or MQC.MQOO_FAIL_IF_QUIESCING)
                     ProgramExecution.LogApplicationEvent("Attempting another get on Reply Queue: RetryCount=" & aintRetryCount, EventLogEntryType.Warning, "")

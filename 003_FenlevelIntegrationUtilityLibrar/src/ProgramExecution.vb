@@ -253,10 +253,14 @@ Public Class ProgramExecution
      strConfigFile = Environ("FENLEVELRunDir") & "\" & GetRuntimeEnvironment() & "\ConfigFiles\" & astrConfigFileName
      objFileStream = New FileStream(strConfigFile, FileMode.Open, FileAccess.Read, FileShare.Read)
      objStreamReader = New StreamReader(objFileStream)
-     objXmlDoc = New XmlDocument
-     objXmlDoc.Load(objFileStream)
-     objFileStream.Close()
-     objStreamReader.Close()
+     Try
+        objXmlDoc = New XmlDocument
+        objXmlDoc.Load(objFileStream)
+     Finally
+        ' Closed also when the file does not hold well-formed XML.
+        objFileStream.Close()
+        objStreamReader.Close()
+     End Try
 
      Return objXmlDoc
 
@@ -371,7 +375,7 @@ Public Class ProgramExecution
         'Now look at dynamic sleep periods if we specified any
         If mblnDynamicSleepPeriodSpecified = True Then
            objEnvironmentDOM = New XmlDocument
-           objEnvironmentDOM.Load(Environ("MSCRUNDIR") & "\" & mstrEnvironment & "\ConfigFiles\" & "Environment.xml")
+           objEnvironmentDOM.Load(Environ("FENLEVELRunDir") & "\" & mstrEnvironment & "\ConfigFiles\" & "Environment.xml")
            intSleepPeriodCount = 0
            For intSleepPeriodIndex = 0 To UBound(mstrCmdLineSleepPeriod)
               If Split(mstrCmdLineSleepPeriod(intSleepPeriodIndex), "-")(0) = "DYN" Then
@@ -477,8 +481,8 @@ Public Class ProgramExecution
            blnDynamicSleepPeriodUpdated = False
            objEnvironmentDOM = New XmlDocument
            ' The file is reloaded on every call, so edits to Environment.xml apply without a
-           ' restart. This path uses MSCRUNDIR, while GetConfigFile uses FENLEVELRunDir.
-           objEnvironmentDOM.Load(Environ("MSCRUNDIR") & "\" & mstrEnvironment & "\ConfigFiles\" & "Environment.xml")
+           ' restart. The path uses FENLEVELRunDir, the folder the environment name is taken from.
+           objEnvironmentDOM.Load(Environ("FENLEVELRunDir") & "\" & mstrEnvironment & "\ConfigFiles\" & "Environment.xml")
            intSleepPeriodCount = 0
            For intSleepPeriodIndex = 0 To UBound(mstrCmdLineSleepPeriod)
               If Split(mstrCmdLineSleepPeriod(intSleepPeriodIndex), "-")(0) = "DYN" Then
@@ -623,6 +627,12 @@ Public Class ProgramExecution
                  ' "EVERY-2200-0600" sleeps from 22:00 to 04:00 the next day.
                  adtSleepPeriodEndDate = DateAdd(DateInterval.Hour, CInt(Mid(strScheduleParts(2), 1, 2)), adtSleepPeriodStartDate)
                  adtSleepPeriodEndDate = DateAdd(DateInterval.Minute, CInt(Mid(strScheduleParts(2), 3, 2)), adtSleepPeriodEndDate)
+                 ' A window that began yesterday and is still open, as after midnight in a night
+                 ' window, is the current one.
+                 If Now() < DateAdd(DateInterval.Day, -1, adtSleepPeriodEndDate) Then
+                    adtSleepPeriodStartDate = DateAdd(DateInterval.Day, -1, adtSleepPeriodStartDate)
+                    adtSleepPeriodEndDate = DateAdd(DateInterval.Day, -1, adtSleepPeriodEndDate)
+                 End If
               Else
                  'Otherwise, a startup period was established so just advance it a day
                  adtSleepPeriodStartDate = DateAdd(DateInterval.Day, 1, adtSleepPeriodStartDate)
@@ -665,6 +675,12 @@ Public Class ProgramExecution
                  adtSleepPeriodStartDate = Month(adtSleepPeriodStartDate) & "/" & Day(adtSleepPeriodStartDate) & "/" & Year(adtSleepPeriodStartDate) & " " & Mid(strScheduleParts(1), 1, 2) & ":" & Mid(strScheduleParts(1), 3, 2)
                  adtSleepPeriodEndDate = DateAdd(DateInterval.Hour, CInt(Mid(strScheduleParts(2), 1, 2)), adtSleepPeriodStartDate)
                  adtSleepPeriodEndDate = DateAdd(DateInterval.Minute, CInt(Mid(strScheduleParts(2), 3, 2)), adtSleepPeriodEndDate)
+                 ' A window that began a week before and is still open, as the morning after a
+                 ' night window, is the current one.
+                 If Now() < DateAdd(DateInterval.Day, -7, adtSleepPeriodEndDate) Then
+                    adtSleepPeriodStartDate = DateAdd(DateInterval.Day, -7, adtSleepPeriodStartDate)
+                    adtSleepPeriodEndDate = DateAdd(DateInterval.Day, -7, adtSleepPeriodEndDate)
+                 End If
               Else
                  adtSleepPeriodStartDate = DateAdd(DateInterval.Day, 7, adtSleepPeriodStartDate)
                  adtSleepPeriodStartDate = Month(adtSleepPeriodStartDate) & "/" & Day(adtSleepPeriodStartDate) & "/" & Year(adtSleepPeriodStartDate) & " " & Mid(strScheduleParts(1), 1, 2) & ":" & Mid(strScheduleParts(1), 3, 2)

@@ -41,7 +41,8 @@ Public Class Security
             lcsCryptStream.FlushFinalBlock()
             EncryptText = Convert.ToBase64String(lmsMemStream.ToArray())
         Catch exError As Exception
-            EncryptText = exError.Message
+            ' A failure is raised, so its message is never taken for the cipher text.
+            Throw
         End Try
     End Function 'Encrypt
 
@@ -59,7 +60,8 @@ Public Class Security
             lcsCryptStream.FlushFinalBlock()
             DecryptText = Encoding.UTF8.GetString(lmsMemStream.ToArray())
         Catch exError As Exception
-            DecryptText = exError.Message
+            ' A wrong key or damaged input is raised, so its message is never taken for the text.
+            Throw
         End Try
 
     End Function 'Decrypt

@@ -91,7 +91,7 @@ Public Class Soap
             objHttpRequest.Headers.Add("SOAPAction", strSoapAction)
 
             objHttpRequest.ContentType = "text/xml;charset=UTF-8"
-            objStreamWriter = New StreamWriter(objHttpRequest.GetRequestStream(), System.Text.Encoding.ASCII)
+            objStreamWriter = New StreamWriter(objHttpRequest.GetRequestStream(), New System.Text.UTF8Encoding(False))
             objStreamWriter.Write(objXmlSoapEnvelopeDoc.OuterXml)
             ' Closing the writer ends the request body. This must happen before GetResponse is
             ' called.
@@ -106,6 +106,8 @@ Public Class Soap
                 ' Only this exact message text triggers the second content type. Any other error,
                 ' including a 415 worded differently, is rethrown to the outer retry.
                 If objEx.Message = "The remote server returned an error: (415) Cannot process the message because the content type 'text/xml;charset=UTF-8' was not the expected type 'application/soap+xml; charset=utf-8'.." Then
+                    ' The refused response is closed before the second attempt.
+                    CType(objEx, WebException).Response.Close()
                     ' A WebRequest cannot be sent twice after GetResponse. So a new request is
                     ' created, and the body is written again under the SOAP 1.2 content type.
                     objHttpRequest = WebRequest.Create(objUri)
@@ -114,7 +116,7 @@ Public Class Soap
                     objHttpRequest.Headers.Add("SOAPAction", strSoapAction)
 
                     objHttpRequest.ContentType = "application/soap+xml; charset=utf-8"
-                    objStreamWriter = New StreamWriter(objHttpRequest.GetRequestStream(), System.Text.Encoding.ASCII)
+                    objStreamWriter = New StreamWriter(objHttpRequest.GetRequestStream(), New System.Text.UTF8Encoding(False))
                     objStreamWriter.Write(objXmlSoapEnvelopeDoc.OuterXml)
                     objStreamWriter.Close()
 
@@ -125,7 +127,7 @@ Public Class Soap
 
             End Try
 
-            objStreamReader = New StreamReader(objHttpResponse.GetResponseStream(), System.Text.Encoding.ASCII)
+            objStreamReader = New StreamReader(objHttpResponse.GetResponseStream(), System.Text.Encoding.UTF8)
             strResponse = objStreamReader.ReadToEnd()
             objStreamReader.Close()
             objStreamReader = Nothing
@@ -147,6 +149,10 @@ Public Class Soap
             If Not objHttpResponse Is Nothing Then
                 objHttpResponse.Close()
                 objHttpResponse = Nothing
+            End If
+            ' An error status comes with a response of its own, which is closed too.
+            If TypeOf objEx Is WebException AndAlso Not CType(objEx, WebException).Response Is Nothing Then
+                CType(objEx, WebException).Response.Close()
             End If
 
             objUri = Nothing
@@ -262,7 +268,7 @@ Public Class Soap
             ElseIf astrSoapMessageVersion.Contains("Addressing10") Then
                 Return "http://www.w3.org/2005/08/addressing"
             ElseIf astrSoapMessageVersion.Contains("Addressing200408") Then
-                Return "http://schemas.microsoft.com/ws/2005/05/addressing/none"
+                Return "http://schemas.xmlsoap.org/ws/2004/08/addressing"
             ElseIf astrSoapMessageVersion.Contains("AddressingAugust2004") Then
                 Return "http://schemas.xmlsoap.org/ws/2004/08/addressing"
             ElseIf astrSoapMessageVersion.Contains("WSAddressingMarch2004") Then

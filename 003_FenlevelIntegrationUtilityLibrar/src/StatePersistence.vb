@@ -28,8 +28,9 @@ Public Class StatePersistence
         ' Parameters are name/value pairs in one flat array: even index is the name, odd index the
         ' value. An upper bound of 3 gives four elements, i.e. two pairs.
         Dim larrParams(3) As String
+        ' No comment is bound as Nothing, which the database stores as NULL.
         If astrStateComment = "" Then
-            lstrStateComment = "Null"
+            lstrStateComment = Nothing
         Else
             lstrStateComment = astrStateComment
         End If

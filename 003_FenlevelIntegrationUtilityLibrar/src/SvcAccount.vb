@@ -307,7 +307,7 @@ Public Class SvcAccount
     Catch ex As Exception
       Threading.Thread.Sleep(5000)
       Try
-        objDoc = InternalResource.Database.ExecuteQuery(strSql, strReplicaMqDbName, strReplicaMqDbServerInstance, strMqUserId, strMqPassword, False, Nothing)
+        objDoc = InternalResource.Database.ExecuteQuery(strSql, strReplicaMqDbName, strReplicaMqDbServerInstance, strReplicaMqUserId, strReplicaMqPassword, False, If(astrSvcAccountID.Length > 0, strParms, Nothing))
       Catch ex2 As Exception
         Threading.Thread.Sleep(5000)
         ' The count only grows on replica failures. Rounds with counts 0 to 6 run, so the

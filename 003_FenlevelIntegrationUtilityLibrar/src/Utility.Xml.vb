@@ -12,7 +12,7 @@ Public Class Xml
 
     Public Shared ReadOnly Property NamespaceURI() As String
         Get
-            Return "http://www.w3.org/xml/1998/namespace"
+            Return "http://www.w3.org/XML/1998/namespace"
         End Get
     End Property
 
@@ -155,8 +155,11 @@ Public Class Xml
             Try
                 ' Another caller may already have added the same path. Only the exact
                 ' duplicate-key message is ignored, and any other ArgumentException is rethrown.
-                aobjSchemasLoadedDatesCollection.Add(CStr(dtmOldReadDate), astrFullSchemaPath)
-                aobjSchemasCollection.Add(objXmlSchemaSet, astrFullSchemaPath)
+                ' Without caches the schema is only loaded.
+                If Not aobjSchemasCollection Is Nothing Then
+                    aobjSchemasLoadedDatesCollection.Add(CStr(dtmOldReadDate), astrFullSchemaPath)
+                    aobjSchemasCollection.Add(objXmlSchemaSet, astrFullSchemaPath)
+                End If
             Catch objArgumentException As ArgumentException
                 If objArgumentException.Message <> "Add failed. Duplicate key value supplied." Then
                     Throw objArgumentException
@@ -182,7 +185,7 @@ Public Class Xml
         End Try
         ' The load time is set to Now on every load. A Changed value later than the current time
         ' therefore reloads on every call until that time has passed.
-        If dtmLastChanged > dtmOldReadDate Then
+        If dtmLastChanged > dtmOldReadDate And Not aobjSchemasCollection Is Nothing Then
             ' Schema has been changed since read so remove the existing one and add the new one
             aobjSchemasLoadedDatesCollection.Remove(astrFullSchemaPath)
             aobjSchemasCollection.Remove(astrFullSchemaPath)
@@ -242,8 +245,11 @@ Public Class Xml
             objXmlSchemaSet = New XmlSchemaSet()
             ' A Nothing namespace takes the targetNamespace declared in the schema file.
             objXmlSchemaSet.Add(Nothing, objXmlTextReader)
+            objXmlTextReader.Close()
             Return objXmlSchemaSet
         Catch objException As Exception
+            ' The file is released before the next attempt.
+            If Not objXmlTextReader Is Nothing Then objXmlTextReader.Close()
             If aintRetryCount < 5 Then
                 aintRetryCount += 1
                 ProgramExecution.LogApplicationEvent("Error loading schema: " & objException.Message, EventLogEntryType.Warning, "")
@@ -360,8 +366,11 @@ Public Class Xml
         Catch objException As Exception
             objXslTransform = GetXslTransformUsingFullPath(astrFullTransformPath)
             Try
-                aobjTransformsCollection.Add(objXslTransform, astrFullTransformPath)
-                aobjTransformsLoadedDatesCollection.Add(CStr(Now), astrFullTransformPath)
+                ' Without caches the transform is only loaded.
+                If Not aobjTransformsCollection Is Nothing Then
+                    aobjTransformsCollection.Add(objXslTransform, astrFullTransformPath)
+                    aobjTransformsLoadedDatesCollection.Add(CStr(Now), astrFullTransformPath)
+                End If
             Catch objArgumentException As ArgumentException
                 If objArgumentException.Message <> "Add failed. Duplicate key value supplied." Then
                     Throw objArgumentException

@@ -16,23 +16,28 @@ Public Class FileSystem
         ' Tiff and Jpeg both go through System.Drawing. Data that does not decode as an image
         ' makes Image.FromStream throw ArgumentException.
         If audtFileType = PageCountFileType.Tiff Or audtFileType = PageCountFileType.Jpeg Then
-            Dim objImage As System.Drawing.Image = System.Drawing.Image.FromStream(aobjStream)
-            ' A multi-page TIFF reports one frame per page along the Page dimension.
-            Dim count As Integer = objImage.GetFrameCount(System.Drawing.Imaging.FrameDimension.Page)
-            Return count
+            Using objImage As System.Drawing.Image = System.Drawing.Image.FromStream(aobjStream)
+                ' A multi-page TIFF reports one frame per page along the Page dimension.
+                Dim count As Integer = objImage.GetFrameCount(System.Drawing.Imaging.FrameDimension.Page)
+                Return count
+            End Using
         ElseIf audtFileType = PageCountFileType.Pdf Then
             ' iTextSharp parses the PDF structure, so a damaged or non-PDF stream throws here
             ' instead of returning a count.
             Dim objPdfReader As New PdfReader(aobjStream)
-            Return objPdfReader.NumberOfPages
+            Try
+                Return objPdfReader.NumberOfPages
+            Finally
+                objPdfReader.Close()
+            End Try
         Else
             Throw New System.Exception("Cannot determine page count for specified file type")
         End If
     End Function
     ''' <summary>
-    ''' Returns one extension per MIME type, without a leading dot, and several MIME types share the
-    ''' same extension. Any type not listed, including an empty string or Nothing, returns "unknown"
-    ''' rather than throwing.
+    ''' Returns one extension per MIME type, the usual one where a type has several, without a
+    ''' leading dot, and several MIME types share the same extension. Any type not listed,
+    ''' including an empty string or Nothing, returns "unknown" rather than throwing.
     ''' </summary>
     Public Shared Function GetFileExtension(ByVal astrMimeType As String) As String
         ' Each case is an exact whole-string match. A type that carries parameters, such as
@@ -41,12 +46,12 @@ Public Class FileSystem
         ' the default Binary.
         Select Case astrMimeType
             Case "x-world/x-3dmf" : Return "3dm"
-            Case "application/octet-stream" : Return "a"
+            Case "application/octet-stream" : Return "bin"
             Case "application/x-authorware-bin" : Return "aab"
             Case "application/x-authorware-map" : Return "aam"
             Case "application/x-authorware-seg" : Return "aas"
             Case "text/vnd.abc" : Return "abc"
-            Case "text/html" : Return "acgi"
+            Case "text/html" : Return "html"
             Case "video/animaflex" : Return "afl"
             Case "application/postscript" : Return "ai"
             Case "audio/aiff" : Return "aif"
@@ -75,13 +80,13 @@ Public Class FileSystem
             Case "application/macbinary" : Return "bin"
             Case "application/x-binary" : Return "bin"
             Case "application/x-macbinary" : Return "bin"
-            Case "image/bmp" : Return "bm"
+            Case "image/bmp" : Return "bmp"
             Case "image/x-windows-bmp" : Return "bmp"
             Case "application/book" : Return "boo"
             Case "application/x-bzip2" : Return "boz"
             Case "application/x-bsh" : Return "bsh"
             Case "application/x-bzip" : Return "bz"
-            Case "text/plain" : Return "c"
+            Case "text/plain" : Return "txt"
             Case "text/x-c" : Return "c"
             Case "application/vnd.ms-pki.seccat" : Return "cat"
             Case "application/clariscad" : Return "ccad"
@@ -186,8 +191,8 @@ Public Class FileSystem
             Case "audio/x-jam" : Return "jam"
             Case "text/x-java-source" : Return "jav"
             Case "application/x-java-commerce" : Return "jcm"
-            Case "image/jpeg" : Return "jfif"
-            Case "image/pjpeg" : Return "jfif"
+            Case "image/jpeg" : Return "jpg"
+            Case "image/pjpeg" : Return "jpg"
             Case "image/x-jps" : Return "jps"
             Case "application/x-javascript" : Return "js"
             Case "image/jutvision" : Return "jut"
@@ -208,8 +213,8 @@ Public Class FileSystem
             Case "application/lzx" : Return "lzx"
             Case "application/x-lzx" : Return "lzx"
             Case "text/x-m" : Return "m"
-            Case "video/mpeg" : Return "m1v"
-            Case "audio/mpeg" : Return "m2a"
+            Case "video/mpeg" : Return "mpg"
+            Case "audio/mpeg" : Return "mp3"
             Case "audio/x-mpequrl" : Return "m3u"
             Case "application/x-troff-man" : Return "man"
             Case "application/x-navimap" : Return "map"
@@ -236,7 +241,7 @@ Public Class FileSystem
             Case "application/x-meme" : Return "mm"
             Case "audio/mod" : Return "mod"
             Case "audio/x-mod" : Return "mod"
-            Case "video/quicktime" : Return "moov"
+            Case "video/quicktime" : Return "mov"
             Case "video/x-sgi-movie" : Return "movie"
             Case "audio/x-mpeg" : Return "mp2"
             Case "video/x-mpeg" : Return "mp2"
@@ -292,7 +297,7 @@ Public Class FileSystem
             Case "application/x-portable-anymap" : Return "pnm"
             Case "image/x-portable-anymap" : Return "pnm"
             Case "application/mspowerpoint" : Return "pot"
-            Case "application/vnd.ms-powerpoint" : Return "pot"
+            Case "application/vnd.ms-powerpoint" : Return "ppt"
             Case "model/x-pov" : Return "pov"
             Case "image/x-portable-pixmap" : Return "ppm"
             Case "application/powerpoint" : Return "ppt"
@@ -437,7 +442,7 @@ Public Class FileSystem
             Case "application/excel" : Return "xl"
             Case "application/x-excel" : Return "xla"
             Case "application/x-msexcel" : Return "xla"
-            Case "application/vnd.ms-excel" : Return "xlb"
+            Case "application/vnd.ms-excel" : Return "xls"
             Case "audio/xm" : Return "xm"
             Case "application/xml" : Return "xml"
             Case "text/xml" : Return "xml"
@@ -497,16 +502,19 @@ Public Class FileSystem
 
         'Create the file.
         Dim afileStream As New FileStream(aobjUri.OriginalString, FileMode.Create, FileAccess.Write, FileShare.Write)
-        ' A StreamWriter over a stream writes UTF-8 without a byte-order mark, so the saved text
-        ' is always in that encoding.
-        Dim astreamWriter As New StreamWriter(afileStream)
-        astreamWriter.Write(astrFileContents)
-        ' Only the file stream is closed below, and closing it does not flush the writer, so text
-        ' still buffered in the StreamWriter would be lost without this Flush.
-        astreamWriter.Flush()
+        Try
+            ' A StreamWriter over a stream writes UTF-8 without a byte-order mark, so the saved text
+            ' is always in that encoding.
+            Dim astreamWriter As New StreamWriter(afileStream)
+            astreamWriter.Write(astrFileContents)
+            ' Only the file stream is closed below, and closing it does not flush the writer, so text
+            ' still buffered in the StreamWriter would be lost without this Flush.
+            astreamWriter.Flush()
 
-        'Clean-up.
-        afileStream.Close()
+        Finally
+            'Clean-up, also when the write fails.
+            afileStream.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Writes the entire memory stream to the file at the Uri's OriginalString, with the same path
@@ -535,23 +543,27 @@ Public Class FileSystem
         'Create the file.
         Dim afileStream As New FileStream(aobjUri.OriginalString, FileMode.Create, FileAccess.Write, FileShare.Write)
         Dim abinaryWriter As New BinaryWriter(afileStream)
-        ' Rewinds so the whole stream is saved even if the caller left the position at its end,
-        ' for example right after filling it.
-        aobjMemoryStream.Position = 0
+        Try
+            ' Rewinds so the whole stream is saved even if the caller left the position at its end,
+            ' for example right after filling it.
+            aobjMemoryStream.Position = 0
 
-        'Write contents to the file.
-        Do
-            ' Read returns 0 only at end of stream. The last pass writes zero bytes, which changes
-            ' nothing, and then ends the loop.
-            aintReadBytes = aobjBinaryReader.Read(abytBuffer, 0, abytBuffer.Length)
-            abinaryWriter.Write(abytBuffer, 0, aintReadBytes)
-        Loop While aintReadBytes > 0
+            'Write contents to the file.
+            Do
+                ' Read returns 0 only at end of stream. The last pass writes zero bytes, which changes
+                ' nothing, and then ends the loop.
+                aintReadBytes = aobjBinaryReader.Read(abytBuffer, 0, abytBuffer.Length)
+                abinaryWriter.Write(abytBuffer, 0, aintReadBytes)
+            Loop While aintReadBytes > 0
 
-        'Clean-up.
-        abinaryWriter.Flush()
-        ' Only the file stream is closed. The reader and writer are not closed, so the caller's
-        ' memory stream stays open, with its position left at its end.
-        afileStream.Close()
+            'Clean-up.
+            abinaryWriter.Flush()
+        Finally
+            ' Only the file stream is closed, also when the copy fails. The reader and writer are
+            ' not closed, so the caller's memory stream stays open, with its position left at its
+            ' end.
+            afileStream.Close()
+        End Try
         abinaryWriter = Nothing
         aobjBinaryReader = Nothing
     End Sub
@@ -573,15 +585,18 @@ Public Class FileSystem
         afileStream.Position = 0
 
         'Copy contents to the memory stream.
-        Do
-            ' Read returns 0 only at end of file, which ends the copy. The last pass writes zero
-            ' bytes.
-            aintReadBytes = afileStream.Read(abytBuffer, 0, abytBuffer.Length)
-            amemoryStream.Write(abytBuffer, 0, aintReadBytes)
-        Loop While aintReadBytes > 0
+        Try
+            Do
+                ' Read returns 0 only at end of file, which ends the copy. The last pass writes zero
+                ' bytes.
+                aintReadBytes = afileStream.Read(abytBuffer, 0, abytBuffer.Length)
+                amemoryStream.Write(abytBuffer, 0, aintReadBytes)
+            Loop While aintReadBytes > 0
 
-        'Clean-up.
-        afileStream.Close()
+        Finally
+            'Clean-up, also when a read fails.
+            afileStream.Close()
+        End Try
         afileStream = Nothing
         ' After the copy, the returned stream's position is at its end. Callers must set Position
         ' to 0 before reading, or they read nothing.

@@ -401,11 +401,13 @@ Module mFunctionsAndConstants
             objResp = CType(objRequest.GetResponse(), FtpWebResponse)
         Catch ex As Exception
             ' A 550 reply for this folder ends the call with nothing added, so a missing or
-            ' inaccessible folder yields no entries. The match is on the full message text.
+            ' inaccessible folder yields no entries. The match is on the full message text. Any
+            ' other error, such as a refused login, is raised as it is.
             If ex.Message = "The remote server returned an error: (550) File unavailable (e.g., file not found, no access)." Then
                 'This is a special situation that is only allowed for RetrieveFTP
                 Exit Sub
             End If
+            Throw
         End Try
 
         objRS = Nothing
@@ -482,7 +484,7 @@ Module mFunctionsAndConstants
                             'Installs FileInfo object if appropriate
                             If ablnExclude = True And ablnInclude = True Then
                                 objReturningFileInfo = New FileInfo
-                                If astrFtpUri.Contains("*'") Then
+                                If astrFtpUri.Contains("/'") Then
                                     objReturningFileInfo.Path = Mid(astrFtpUri, 1, InStr(astrFtpUri, "/'")) & objFileInfo.Name
                                     objReturningFileInfo.FolderPath = Mid(astrFtpUri, 1, InStr(astrFtpUri, "/'") - 1)
                                 Else
@@ -506,11 +508,10 @@ Module mFunctionsAndConstants
             If Not objSR Is Nothing Then
                 objSR.Close()
             End If
+            ' The response is closed after the reader, so the reader and stream are released
+            ' first, and also when the listing cannot be read.
+            objResp.Close()
         End Try
-
-        ' The response is closed after the Finally block, so the reader and stream are released
-        ' first.
-        objResp.Close()
     End Sub
 
     ''' <summary>
@@ -699,9 +700,9 @@ Module mFunctionsAndConstants
         Else
             'Skip file size and take the name that follows it
             Dim strArr As String()
-            strArr = strTemp.Split(" "c)
+            strArr = strTemp.Split(New Char() {" "c}, 2)
             ' For a file, the remaining text is the size, one space and the name, so index 1 is
-            ' the name. For example, "1234 report.txt" gives "report.txt".
+            ' the name, spaces and all. For example, "1234 my report.txt" gives "my report.txt".
             strTemp = strArr(1)
             iFileStruct.IsDirectory = False
         End If
@@ -743,9 +744,9 @@ Module mFunctionsAndConstants
         strTmp = astrRecord.Trim()
 
         'a unix style file list start with the size of file, if it is total let us skip
-        If astrRecord.ToLower().Contains("total") Then
-            ' Any line containing "total" anywhere, in any case, becomes the "Headers" sentinel,
-            ' even when the text is part of a file name. GetList drops these entries.
+        If strTmp.ToLower().StartsWith("total") Then
+            ' A line starting with "total", in any case, becomes the "Headers" sentinel, which
+            ' GetList drops. A file whose name holds the word is an entry like any other.
             objFileStruct.Name = "Headers"
             Return objFileStruct
         End If
@@ -791,9 +792,12 @@ Module mFunctionsAndConstants
             Dim strTemp As String()
             strTemp = strDateTime.Split(" "c)
             ' This form shows a time but no year, so the current year is inserted to make it
-            ' parseable, turning "Mar 15 10:44" into "Mar 15, <current year> 10:44". Entries that
-            ' show a year in place of the time fail the pattern and are parsed as they stand.
+            ' parseable, turning "Mar 15 10:44" into "Mar 15, <current year> 10:44". Such a date
+            ' lies in the past months, so one that would fall after today is from last year.
+            ' Entries that show a year in place of the time fail the pattern and are parsed as
+            ' they stand.
             strDateTime = strTemp(0) & " " & strTemp(1) & ", " & Now.Year.ToString() & " " & strTemp(2)
+            If DateTime.Parse(strDateTime) > Now.AddDays(1) Then strDateTime = strTemp(0) & " " & strTemp(1) & ", " & (Now.Year - 1).ToString() & " " & strTemp(2)
         End If
 
         ' CreateTime holds the parsed date written back out with DateTime.ToString() in the

@@ -15,7 +15,9 @@ Public Class BasicsTests
         Dim lstrCipher As String = Security.EncryptText("account 1234", "secretk1")
         Assert.NotEqual("account 1234", lstrCipher)
         Assert.Equal("account 1234", Security.DecryptText(lstrCipher, "secretk1"))
-        Assert.NotEqual("account 1234", Security.DecryptText(lstrCipher, "otherkey"))
+        ' A wrong key, or one too short for the cipher, is raised, not handed back as the text.
+        Assert.ThrowsAny(Of System.Security.Cryptography.CryptographicException)(Function() Security.DecryptText(lstrCipher, "otherkey"))
+        Assert.ThrowsAny(Of System.Security.Cryptography.CryptographicException)(Function() Security.EncryptText("account 1234", "short"))
     End Sub
 
     <Fact>

@@ -40,6 +40,17 @@ Public Class EmailTests
         lstrMail = Arrived(lstrSubject)
         Assert.Equal("technical@support.test, development@support.test", Header(lstrMail, "To"))
         Assert.Equal("technical.lead@support.test, development.lead@support.test", Header(lstrMail, "Cc"))
+
+        ' Where the environment names only the development group, with no copies, All mails that group.
+        Dim lstrOther As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Path.Combine(lstrOther, "TEST", "ConfigFiles"))
+        File.WriteAllText(Path.Combine(lstrOther, "TEST", "ConfigFiles", "Environment.xml"),
+                          "<Environment><SMTPServer>127.0.0.1</SMTPServer><DevSupportEmailAddress>development@support.test</DevSupportEmailAddress></Environment>")
+        lstrSubject = "Development-" & Guid.NewGuid.ToString("N")
+        RunExample("email service@court.test ALL " & lstrSubject & " body", 0, astrEnvironment:={"MSCRUNDIR=" & lstrOther})
+        lstrMail = Arrived(lstrSubject)
+        Assert.Equal("development@support.test", Header(lstrMail, "To"))
+        Assert.Equal("", Header(lstrMail, "Cc"))
     End Sub
 
     <Fact>

@@ -63,6 +63,7 @@ Public Class FileSystemTests
     Public Sub MimeTypesGiveOneExtensionOrUnknown()
         Assert.Equal("pdf", Files.GetFileExtension("application/pdf"))
         Assert.Equal("tif", Files.GetFileExtension("image/tiff"))
+        Assert.Equal({"html", "txt", "jpg"}, {Files.GetFileExtension("text/html"), Files.GetFileExtension("text/plain"), Files.GetFileExtension("image/jpeg")})
         Assert.Equal("unknown", Files.GetFileExtension("text/xml; charset=utf-8"))
     End Sub
 

@@ -28,15 +28,17 @@ Public Class FtpTests
     <Fact>
     Public Sub FileIsPutListedGotAndDeleted()
         Dim lobjFolder As New Uri("ftp://" & Address("FtpServer") & "/" & mstrFolder)
-        Dim lobjUri As New Uri(lobjFolder.OriginalString & "/filing.txt")
+        Dim lobjUri As New Uri(lobjFolder.OriginalString & "/subtotals.txt")
         Ftp.PutFile(lobjUri, Content("line one" & vbLf & "line two" & vbLf), mstrUser, mstrPassword, False)
         Dim lobjListed = Ftp.GetDirectoryListing(lobjFolder, mstrUser, mstrPassword).Single()
-        Assert.Equal("filing.txt", lobjListed.Name)
+        Assert.Equal("subtotals.txt", lobjListed.Name)
         Assert.Equal(Date.Today, lobjListed.ModifiedDate.Date)
         ' ASCII mode: the server sends its line ends as CR LF
         Assert.Equal("line one" & vbCrLf & "line two" & vbCrLf, Text(Ftp.GetFile(lobjUri, mstrUser, mstrPassword)))
         Ftp.DeleteFile(lobjUri, mstrUser, mstrPassword)
         Assert.Empty(Ftp.GetDirectoryListing(lobjFolder, mstrUser, mstrPassword))
+        ' A refused login is reported as such.
+        Assert.Contains("(530)", Assert.ThrowsAny(Of Net.WebException)(Function() Ftp.GetDirectoryListing(lobjFolder, mstrUser, "wrong")).Message)
     End Sub
 
     <Fact>
@@ -64,6 +66,18 @@ Public Class FtpTests
                      Assert.ThrowsAny(Of Exception)(Sub() Ftp.PutFile(lobjUri, Content("x"), mstrUser, mstrPassword, True, "FB")).Message)
         Assert.Equal("RecForm required if LogicalRecordLength specified",
                      Assert.ThrowsAny(Of Exception)(Sub() Ftp.PutFile(lobjUri, Content("x"), mstrUser, mstrPassword, True, "", 80)).Message)
+
+        ' The temp files hold the password: they go also when the client cannot be run.
+        Dim lstrTemp As String = Path.Combine(mstrEnvFolder, "AppFiles", "Temp")
+        Dim lstrBefore() As String = Directory.GetFiles(lstrTemp)
+        Dim lstrPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", String.Join(Path.PathSeparator, lstrPath.Split(Path.PathSeparator).Where(Function(d) Not File.Exists(Path.Combine(d, "cmd.exe")))))
+        Try
+            Assert.ThrowsAny(Of ComponentModel.Win32Exception)(Sub() Ftp.PutFile(lobjUri, Content("x"), mstrUser, mstrPassword, True, "FB", 80))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", lstrPath)
+        End Try
+        Assert.Equal(lstrBefore, Directory.GetFiles(lstrTemp))
     End Sub
 
     <Fact>
@@ -84,6 +98,9 @@ Public Class FtpTests
         Assert.Equal("two" & vbCrLf, File.ReadAllText(lstrLocal))
         Assert.Equal("Output file already exists and canot be overwritten.",
                      Assert.ThrowsAny(Of Exception)(Sub() Ftp.GetFileSecure(lobjUri, lstrLocal, mstrUser, mstrPassword, lobjCertificate)).Message)
+        ' A file the server does not have leaves no empty local file.
+        Assert.ThrowsAny(Of Net.WebException)(Sub() Ftp.GetFileSecure(New Uri("ftp://" & lstrHost & "/" & mstrFolder & "/missing.txt"), lstrLocal & ".missing", mstrUser, mstrPassword, lobjCertificate))
+        Assert.False(File.Exists(lstrLocal & ".missing"))
 
         Ftp.DeleteFileSecure(lstrHost, mstrFolder, "filing.txt", mstrUser, mstrPassword, lobjCertificate)
         Ftp.DeleteFileSecure(New Uri("ftp://" & lstrHost & "/" & mstrFolder & "/copy.txt"), mstrUser, mstrPassword, lobjCertificate)

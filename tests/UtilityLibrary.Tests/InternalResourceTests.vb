@@ -33,7 +33,10 @@ Public Class InternalResourceTests
         InternalResource.FileSystem.CreateFolder(lstrShare & "\In", "u", "p")
         Assert.True(InternalResource.FileSystem.FolderExists(lstrShare & "\In", "u", "p"))
         InternalResource.FileSystem.PutFile(Convert.ToBase64String(Encoding.UTF8.GetBytes("first")), lstrShare & "\In\a.txt", "u", "p")
-        InternalResource.FileSystem.PutFile(New MemoryStream(Encoding.UTF8.GetBytes("second")), lstrShare & "\In\b.txt", "u", "p")
+        ' A stream just written into is sent whole, from its start.
+        Dim lobjWritten As New MemoryStream
+        lobjWritten.Write(Encoding.UTF8.GetBytes("second"), 0, 6)
+        InternalResource.FileSystem.PutFile(lobjWritten, lstrShare & "\In\b.txt", "u", "p")
         Assert.True(InternalResource.FileSystem.FileExists(lstrShare & "\In\a.txt", "u", "p"))
         Assert.Equal("second", Encoding.UTF8.GetString(Convert.FromBase64String(InternalResource.FileSystem.GetFile(lstrShare & "\In\b.txt", "u", "p"))))
         Dim lstrFiles = InternalResource.FileSystem.GetDirectoryListing(New Uri(lstrShare), True).Select(Function(f) f.RelativePath).OrderBy(Function(s) s)
@@ -97,13 +100,18 @@ Public Class InternalResourceTests
         Dim lstrID As String = StatePersistence.PersistState("<Order id='7'/>", "order 7", #1/2/2030 2:30:00 PM#)
         Assert.Equal("<Order id='7'/>", StatePersistence.RetrieveState(lstrID, lstrComment, ldtmPurge, ldtmPersisted))
         Assert.Equal({"order 7", #1/2/2030 2:30:00 PM#, Date.Today}, {lstrComment, ldtmPurge, ldtmPersisted.Date})
-        Dim lstrFirstID As String = StatePersistence.PersistState("case=7", "first", "c1")
+        Dim lstrFirstID As String = StatePersistence.PersistState("case=7", "first", "c1", #1/3/2030 3:45:00 PM#)
         StatePersistence.PersistState("case=7", "second", "c2")
-        Assert.Equal({"first", lstrFirstID, "c1"}, {StatePersistence.RetrieveState("case=7", lstrFoundID, lstrComment), lstrFoundID, lstrComment})
+        Assert.Equal({"first", lstrFirstID, "c1"}, {StatePersistence.RetrieveState("case=7", lstrFoundID, lstrComment, ldtmPurge), lstrFoundID, lstrComment})
+        Assert.Equal(#1/3/2030 3:45:00 PM#, ldtmPurge)
         StatePersistence.ClearState(lstrFirstID)
         Assert.Equal("second", StatePersistence.RetrieveState("case=7", lstrFoundID, lstrComment))
         StatePersistence.ClearState(lstrID)
         Assert.ThrowsAny(Of Exception)(Function() StatePersistence.RetrieveState(lstrID))
+        ' State kept without a comment has none.
+        lstrComment = ""
+        Assert.Equal("<Order id='8'/>", StatePersistence.RetrieveState(StatePersistence.PersistState("<Order id='8'/>"), lstrComment))
+        Assert.Equal("", lstrComment)
         Assert.Null(StatePersistence.RetrieveState("case=8", lstrFoundID, lstrComment))
     End Sub
 

@@ -4,23 +4,6 @@ Imports System.Text.RegularExpressions
 Public Class LoggingTests
     Private ReadOnly mstrEnvFolder As String = RunFolder.Use()
 
-    ''' <summary>
-    ''' Runs the library's example program from the test folder, so that the library reads its own
-    ''' command line (SP:, THREADTRACE:) as it does in a service. Returns the process id and its output.
-    ''' </summary>
-    Private Function RunExample(ByVal astrArgs As String, ByRef aintProcessId As Integer) As String
-        Dim lobjStart As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "UtilityLibraryExample.exe") & """ " & astrArgs)
-        lobjStart.UseShellExecute = False
-        lobjStart.RedirectStandardOutput = True
-        Using lobjProcess As Process = Process.Start(lobjStart)
-            aintProcessId = lobjProcess.Id
-            Dim lstrOutput As String = lobjProcess.StandardOutput.ReadToEnd()
-            lobjProcess.WaitForExit()
-            Assert.Equal(0, lobjProcess.ExitCode)
-            Return lstrOutput
-        End Using
-    End Function
-
     <Fact>
     Public Sub ApplicationEventsGoWhereMonoEventlogTypeSays()
         Dim lstrStore As String = Path.Combine(mstrEnvFolder, "Logs", "EventLog")
@@ -61,7 +44,8 @@ Public Class LoggingTests
         If ldtmStart.AddHours(1) < Now Then ldtmStart = ldtmStart.AddDays(1)
         Dim lstrPeriod As String = "EVERY-" & Format(ldtmStart, "HHmm") & "-0100"
         Dim lintProcessId As Integer
-        Dim lstrOutput As String = RunExample("sleep:check SP:" & lstrPeriod & ",DYN-Nightly", lintProcessId)
+        ' Environment.xml is found from FENLEVELRunDir alone, as the rest of the library finds it.
+        Dim lstrOutput As String = RunExample("sleep:check SP:" & lstrPeriod & ",DYN-Nightly", lintProcessId, astrEnvironment:={"MSCRUNDIR="})
 
         Assert.Contains("Static: " & Format(ldtmStart, "MM/dd/yyyy hh:mm tt") & " to " & Format(ldtmStart.AddHours(1), "MM/dd/yyyy hh:mm tt") & " (" & lstrPeriod & ")", lstrOutput)
         ' Environment.xml has SUN-0313-0001 for class Nightly: the next Sunday's 03:13.
@@ -71,5 +55,13 @@ Public Class LoggingTests
         Assert.Equal(DayOfWeek.Sunday, ldtmSunday.DayOfWeek)
         Assert.InRange(ldtmSunday, Date.Today, Date.Today.AddDays(7))
         Assert.EndsWith("awake" & Environment.NewLine, lstrOutput)
+
+        ' A night window that began yesterday and ends in half an hour is the current one, so the
+        ' program goes to sleep in it (and is stopped there).
+        Dim ldtmNext As Date = Now.AddHours(1)
+        Dim ldtmOvernight As Date = ldtmNext.Date.Add(New TimeSpan(ldtmNext.Hour, ldtmNext.Minute, 0)).AddDays(-1)
+        lstrPeriod = "EVERY-" & Format(ldtmOvernight, "HHmm") & "-2330"
+        lstrOutput = RunExample("sleep:check SP:" & lstrPeriod, lintProcessId, "Entering Static Sleep Period")
+        Assert.Contains("Entering Static Sleep Period: " & Format(ldtmOvernight, "MM/dd/yyyy hh:mm tt") & " to " & Format(ldtmOvernight.AddMinutes(23 * 60 + 30), "MM/dd/yyyy hh:mm tt"), lstrOutput)
     End Sub
 End Class

@@ -38,6 +38,7 @@ Public Class SoapTests
         ' A reference rewritten for the August 2004 addressing keeps its parameters as ReferenceProperties.
         Dim lobjOld As XmlDocument = Soap.CreateEndpointReference(lobjTo.DocumentElement, Soap.GetSoapMessageVersion("Soap12WSAddressingAugust2004"))
         Assert.Equal(Soap.WsaNamespaceUri("Soap12WSAddressingAugust2004"), lobjOld.DocumentElement.NamespaceURI)
+        Assert.Equal("http://schemas.xmlsoap.org/ws/2004/08/addressing", Soap.WsaNamespaceUri("Soap12WSAddressing200408"))
         Assert.Equal("17", lobjOld.SelectSingleNode("/*/*[local-name()='ReferenceProperties']/*").InnerText)
     End Sub
 
@@ -73,15 +74,16 @@ Public Class SoapTests
                     Dim lobjContext As HttpListenerContext = lobjListener.GetContext()
                     Dim lstrRequest As String = New StreamReader(lobjContext.Request.InputStream).ReadToEnd()
                     Dim lbytReply As Byte() = Encoding.UTF8.GetBytes("<s:Envelope xmlns:s='http://schemas.xmlsoap.org/soap/envelope/'><s:Body><Pong>" &
-                        lobjContext.Request.Headers("SOAPAction") & " " & lobjContext.Request.ContentType & "</Pong></s:Body></s:Envelope>")
+                        lobjContext.Request.Headers("SOAPAction") & " " & lobjContext.Request.ContentType & "</Pong><Clerk>Zoë Müller</Clerk></s:Body></s:Envelope>")
                     lobjContext.Response.OutputStream.Write(lbytReply, 0, lbytReply.Length)
                     lobjContext.Response.Close()
                     Return lstrRequest
                 End Function)
             Dim lobjTo As XmlDocument = Soap.CreateEndpointReference("http://127.0.0.1:18301/court/ping", V)
-            Dim lobjReply As XmlDocument = Soap.SendHttp(Soap.CreateSoapEnvelope("urn:court/Ping", lobjTo.DocumentElement, V, Element("<Ping xmlns='urn:court'>17</Ping>")))
+            Dim lobjReply As XmlDocument = Soap.SendHttp(Soap.CreateSoapEnvelope("urn:court/Ping", lobjTo.DocumentElement, V, Element("<Ping xmlns='urn:court'>17 José Núñez</Ping>")))
             Assert.Equal("""urn:court/Ping"" text/xml;charset=UTF-8", lobjReply.SelectSingleNode("//Pong").InnerText)
-            Assert.Contains("<Ping xmlns=""urn:court"">17</Ping>", lobjServer.Result)
+            Assert.Equal("Zoë Müller", lobjReply.SelectSingleNode("//Clerk").InnerText)
+            Assert.Contains("<Ping xmlns=""urn:court"">17 José Núñez</Ping>", lobjServer.Result)
         End Using
     End Sub
 End Class

@@ -50,6 +50,9 @@ Public Class XmlTests
         lobjDoc.LoadXml("<Party xmlns='urn:court'><Name>Ann Lee</Name></Party>")
         Assert.Equal("Ann Lee", CType(Xml.DeSerializeXmlToType(lobjDoc.OuterXml, GetType(Party)), Party).Name)
         Assert.Throws(Of InvalidOperationException)(Function() Xml.DeSerializeXmlToType(lobjDoc, GetType(Party)))
+        ' The reserved xml prefix is bound to NamespaceURI.
+        lobjDoc.LoadXml("<Party xml:lang='fr'><Name>Ann Lee</Name></Party>")
+        Assert.Equal("fr", lobjDoc.DocumentElement.GetAttribute("lang", Xml.NamespaceURI))
     End Sub
 
     <Fact>
@@ -67,9 +70,6 @@ Public Class XmlTests
         File.Delete(Path.Combine(lstrFolder, "timestamp.Xml"))
         Dim lcolDates As New Collection, lcolSchemas As New Collection
         Dim lobjFirst As XmlSchemaSet = Xml.GetXmlSchema("Case.xsd", lcolDates, lcolSchemas, "Cache")
-        ' The loader leaves its reader to the collector, which must free the file before it is replaced.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
         WriteEnvFile("Schemas\Cache\Case.xsd", String.Format(mstrSchema, "string"))
         Assert.Same(lobjFirst, Xml.GetXmlSchema("Case.xsd", lcolDates, lcolSchemas, "Cache"))
         File.WriteAllText(Path.Combine(lstrFolder, "timestamp.Xml"), "<Changed>" & Now.AddMinutes(1).ToString("yyyy-MM-dd HH:mm:ss") & "</Changed>")

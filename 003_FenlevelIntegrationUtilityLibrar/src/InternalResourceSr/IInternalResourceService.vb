@@ -19,7 +19,7 @@ Namespace InternalResourceSr
         ''' the service's value character for character. Renaming a method here does not change the
         ''' Action it sends.
         ''' </summary>
-        <System.ServiceModel.OperationContractAttribute(Action:="http://www.services.example/InternalResource/ProcessMessage", ReplyAction:="http://www.services.example/InternalResource/GetAccountResponse"),  _
+        <System.ServiceModel.OperationContractAttribute(Action:="http://www.services.example/InternalResource/ProcessMessage", ReplyAction:="http://www.services.example/InternalResource/ProcessMessageResponse"),  _
          System.ServiceModel.XmlSerializerFormatAttribute(SupportFaults:=true)>  _
         Function ProcessMessage(ByVal request As Fenlevel.Integration.Utility.Library.v4.InternalResourceSr.ProcessMessageRequestMessage) As Fenlevel.Integration.Utility.Library.v4.InternalResourceSr.ProcessMessageResponseMessage
         
