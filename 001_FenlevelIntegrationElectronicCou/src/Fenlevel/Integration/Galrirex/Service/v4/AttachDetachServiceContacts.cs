@@ -91,7 +91,18 @@ namespace Fenlevel.Integration.Galrirex.Service.v4
 
                 // Blocks until the reply arrives or the two-minute timeout passes, which raises a
                 // TimeoutException.
-                Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview.UserAuthenticationResponseMessageType UserAuthenticationResponseMessage = FilingReviewClient.AuthenticateUser(FilingUser, UserAuthenticationMessage);
+                Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.FilingReview.UserAuthenticationResponseMessageType UserAuthenticationResponseMessage;
+                // The client is closed after the call, or aborted when the call fails.
+                try
+                {
+                    UserAuthenticationResponseMessage = FilingReviewClient.AuthenticateUser(FilingUser, UserAuthenticationMessage);
+                    FilingReviewClient.Close();
+                }
+                catch
+                {
+                    FilingReviewClient.Abort();
+                    throw;
+                }
 
 
 
@@ -164,7 +175,16 @@ namespace Fenlevel.Integration.Galrirex.Service.v4
 
 
 
-                Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.DetachServiceContactResponseMessageType DetachServiceContactResponseMessage = CourtRecordClient.DetachServiceContact(CourtRecordFilingUser, DetachServiceContactMessageType);
+                try
+                {
+                    Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.DetachServiceContactResponseMessageType DetachServiceContactResponseMessage = CourtRecordClient.DetachServiceContact(CourtRecordFilingUser, DetachServiceContactMessageType);
+                    CourtRecordClient.Close();
+                }
+                catch
+                {
+                    CourtRecordClient.Abort();
+                    throw;
+                }
 
          
         }
@@ -231,7 +251,16 @@ namespace Fenlevel.Integration.Galrirex.Service.v4
                 // the channel.
                 CourtRecordClient.InnerChannel.OperationTimeout = new System.TimeSpan(0, 2, 0);
 
-                Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.AttachServiceContactResponseMessageType AttachServiceContactResponseMessage = CourtRecordClient.AttachServiceContact(CourtRecordFilingUser, AttachServiceContactMessageType);
+                try
+                {
+                    Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.AttachServiceContactResponseMessageType AttachServiceContactResponseMessage = CourtRecordClient.AttachServiceContact(CourtRecordFilingUser, AttachServiceContactMessageType);
+                    CourtRecordClient.Close();
+                }
+                catch
+                {
+                    CourtRecordClient.Abort();
+                    throw;
+                }
 
           
         }
