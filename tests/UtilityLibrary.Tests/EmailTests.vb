@@ -51,6 +51,7 @@ Public Class EmailTests
         lstrMail = Arrived(lstrSubject)
         Assert.Equal("development@support.test", Header(lstrMail, "To"))
         Assert.Equal("", Header(lstrMail, "Cc"))
+        Directory.Delete(lstrOther, True)
     End Sub
 
     <Fact>
