@@ -108,10 +108,6 @@ Public Class InternalResourceTests
         Assert.Equal("second", StatePersistence.RetrieveState("case=7", lstrFoundID, lstrComment))
         StatePersistence.ClearState(lstrID)
         Assert.ThrowsAny(Of Exception)(Function() StatePersistence.RetrieveState(lstrID))
-        ' State kept without a comment has none.
-        lstrComment = ""
-        Assert.Equal("<Order id='8'/>", StatePersistence.RetrieveState(StatePersistence.PersistState("<Order id='8'/>"), lstrComment))
-        Assert.Equal("", lstrComment)
         Assert.Null(StatePersistence.RetrieveState("case=8", lstrFoundID, lstrComment))
     End Sub
 

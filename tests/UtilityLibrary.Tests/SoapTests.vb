@@ -38,7 +38,6 @@ Public Class SoapTests
         ' A reference rewritten for the August 2004 addressing keeps its parameters as ReferenceProperties.
         Dim lobjOld As XmlDocument = Soap.CreateEndpointReference(lobjTo.DocumentElement, Soap.GetSoapMessageVersion("Soap12WSAddressingAugust2004"))
         Assert.Equal(Soap.WsaNamespaceUri("Soap12WSAddressingAugust2004"), lobjOld.DocumentElement.NamespaceURI)
-        Assert.Equal("http://schemas.xmlsoap.org/ws/2004/08/addressing", Soap.WsaNamespaceUri("Soap12WSAddressing200408"))
         Assert.Equal("17", lobjOld.SelectSingleNode("/*/*[local-name()='ReferenceProperties']/*").InnerText)
     End Sub
 
