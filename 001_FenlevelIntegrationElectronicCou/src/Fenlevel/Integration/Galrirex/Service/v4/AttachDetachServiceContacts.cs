@@ -113,7 +113,7 @@ namespace Fenlevel.Integration.Galrirex.Service.v4
             CourtRecordClient.ClientCredentials.UserName.Password = "YourAgency'sIntegrationPassword";
           
                 Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.FilingUser CourtRecordFilingUser = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.FilingUser();
-                Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.DetachServiceContactMessageType DetachServiceContactMessageType = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.DetachServiceContactMessageType();
+                Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.DetachServiceContactMessageType DetachServiceContactMessage = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.DetachServiceContactMessageType();
 
                 CourtRecordFilingUser.Username = "filer1@agency.example";
                 // Requires the sign-in reply to carry PersonOtherIdentification with an
@@ -123,24 +123,24 @@ namespace Fenlevel.Integration.Galrirex.Service.v4
                 CourtRecordFilingUser.PasswordHash = UserAuthenticationResponseMessage.PersonOtherIdentification.IdentificationID.Value;
 
 
-                DetachServiceContactMessageType.SendingMDELocationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.IdentificationType();
-                DetachServiceContactMessageType.SendingMDELocationID.IdentificationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
-                DetachServiceContactMessageType.SendingMDELocationID.IdentificationID.Value = "https://efiling.example/WebServices/SampleMessageReceiverWcf/FilingAssemblyService_4_0.svc"; //URI to the Location web service provider records for delivery.
-                DetachServiceContactMessageType.SendingMDEProfileCode = "urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:WebServicesMessaging-2.0";//NIEM WS Message Exchange Metadata Profile ID. - Version 2.0 is referred to in the URI
+                DetachServiceContactMessage.SendingMDELocationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.IdentificationType();
+                DetachServiceContactMessage.SendingMDELocationID.IdentificationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
+                DetachServiceContactMessage.SendingMDELocationID.IdentificationID.Value = "https://efiling.example/WebServices/SampleMessageReceiverWcf/FilingAssemblyService_4_0.svc"; //URI to the Location web service provider records for delivery.
+                DetachServiceContactMessage.SendingMDEProfileCode = "urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:WebServicesMessaging-2.0";//NIEM WS Message Exchange Metadata Profile ID. - Version 2.0 is referred to in the URI
 
                 // The court record service has its own generated types (EntityType1, PersonType1,
                 // ItemChoiceType2), so the filing review objects above cannot be reused here even
                 // though the content is the same.
-                DetachServiceContactMessageType.DocumentSubmitter = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.EntityType1();
+                DetachServiceContactMessage.DocumentSubmitter = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.EntityType1();
 
                 Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.PersonType1 CourtRecordDocumentSubmitterPerson = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.PersonType1();
 
-                DetachServiceContactMessageType.DocumentSubmitter.Item = CourtRecordDocumentSubmitterPerson;
+                DetachServiceContactMessage.DocumentSubmitter.Item = CourtRecordDocumentSubmitterPerson;
                 // Set after the credentials, as in the sign-in client, because reading
                 // InnerChannel creates the channel.
                 CourtRecordClient.InnerChannel.OperationTimeout = new System.TimeSpan(0, 2, 0);
 
-                DetachServiceContactMessageType.DocumentSubmitter.ItemElementName = Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.ItemChoiceType2.EntityPerson;
+                DetachServiceContactMessage.DocumentSubmitter.ItemElementName = Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.ItemChoiceType2.EntityPerson;
 
                 CourtRecordDocumentSubmitterPerson.PersonOtherIdentification = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.IdentificationType[2];
 
@@ -162,22 +162,22 @@ namespace Fenlevel.Integration.Galrirex.Service.v4
 
                 // This must match the case number in AttachServiceContact for the second call to
                 // restore the contact detached here.
-                DetachServiceContactMessageType.CaseTrackingID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
-                DetachServiceContactMessageType.CaseTrackingID.Value = "27-CR-18-4676";
+                DetachServiceContactMessage.CaseTrackingID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
+                DetachServiceContactMessage.CaseTrackingID.Value = "27-CR-18-4676";
 
                 // The contact is named by its e-mail address; the category text tells the service
                 // how to read the identifier.
-                DetachServiceContactMessageType.ServiceRecipientID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.IdentificationType();
-                DetachServiceContactMessageType.ServiceRecipientID.IdentificationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
-                DetachServiceContactMessageType.ServiceRecipientID.IdentificationID.Value = "filer2@agency.example";
-                DetachServiceContactMessageType.ServiceRecipientID.IdentificationCategoryText = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.TextType();
-                DetachServiceContactMessageType.ServiceRecipientID.IdentificationCategoryText.Value = "Email Address";
+                DetachServiceContactMessage.ServiceRecipientID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.IdentificationType();
+                DetachServiceContactMessage.ServiceRecipientID.IdentificationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
+                DetachServiceContactMessage.ServiceRecipientID.IdentificationID.Value = "filer2@agency.example";
+                DetachServiceContactMessage.ServiceRecipientID.IdentificationCategoryText = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.TextType();
+                DetachServiceContactMessage.ServiceRecipientID.IdentificationCategoryText.Value = "Email Address";
 
 
 
                 try
                 {
-                    Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.DetachServiceContactResponseMessageType DetachServiceContactResponseMessage = CourtRecordClient.DetachServiceContact(CourtRecordFilingUser, DetachServiceContactMessageType);
+                    CourtRecordClient.DetachServiceContact(CourtRecordFilingUser, DetachServiceContactMessage);
                     CourtRecordClient.Close();
                 }
                 catch
@@ -201,25 +201,25 @@ namespace Fenlevel.Integration.Galrirex.Service.v4
             CourtRecordClient.ClientCredentials.UserName.Password = "YourAgency'sIntegrationPassword";
 
                 Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.FilingUser CourtRecordFilingUser = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.FilingUser();
-                Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.AttachServiceContactMessageType AttachServiceContactMessageType = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.AttachServiceContactMessageType();
+                Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.AttachServiceContactMessageType AttachServiceContactMessage = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.AttachServiceContactMessageType();
 
                 CourtRecordFilingUser.Username = "filer1@agency.example";
                 CourtRecordFilingUser.Password = "YourFilingUserPassword";
 
 
-                AttachServiceContactMessageType.SendingMDELocationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.IdentificationType();
-                AttachServiceContactMessageType.SendingMDELocationID.IdentificationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
-                AttachServiceContactMessageType.SendingMDELocationID.IdentificationID.Value = "https://efiling.example/WebServices/SampleMessageReceiverWcf/FilingAssemblyService_4_0.svc"; //URI to the Location web service provider records for delivery.
-                AttachServiceContactMessageType.SendingMDEProfileCode = "urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:WebServicesMessaging-2.0";//NIEM WS Message Exchange Metadata Profile ID. - Version 2.0 is referred to in the URI
+                AttachServiceContactMessage.SendingMDELocationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.IdentificationType();
+                AttachServiceContactMessage.SendingMDELocationID.IdentificationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
+                AttachServiceContactMessage.SendingMDELocationID.IdentificationID.Value = "https://efiling.example/WebServices/SampleMessageReceiverWcf/FilingAssemblyService_4_0.svc"; //URI to the Location web service provider records for delivery.
+                AttachServiceContactMessage.SendingMDEProfileCode = "urn:oasis:names:tc:legalxml-courtfiling:schema:xsd:WebServicesMessaging-2.0";//NIEM WS Message Exchange Metadata Profile ID. - Version 2.0 is referred to in the URI
 
-                AttachServiceContactMessageType.DocumentSubmitter = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.EntityType1();
+                AttachServiceContactMessage.DocumentSubmitter = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.EntityType1();
 
                 Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.OrganizationType1 DocumentSubmitterOrganization = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.OrganizationType1();
 
                 // Organization submitter, so the choice value is EntityOrganization; pairing it
                 // with a person object would fail serialization.
-                AttachServiceContactMessageType.DocumentSubmitter.Item = DocumentSubmitterOrganization;
-                AttachServiceContactMessageType.DocumentSubmitter.ItemElementName = Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.ItemChoiceType2.EntityOrganization;
+                AttachServiceContactMessage.DocumentSubmitter.Item = DocumentSubmitterOrganization;
+                AttachServiceContactMessage.DocumentSubmitter.ItemElementName = Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.ItemChoiceType2.EntityOrganization;
 
                 DocumentSubmitterOrganization.OrganizationIdentification = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.IdentificationType();
                 DocumentSubmitterOrganization.OrganizationIdentification.IdentificationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
@@ -230,22 +230,22 @@ namespace Fenlevel.Integration.Galrirex.Service.v4
                 DocumentSubmitterOrganization.OrganizationName.Value = "Organization/Agency name goes here";
 
 
-                AttachServiceContactMessageType.CaseTrackingID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
-                AttachServiceContactMessageType.CaseTrackingID.Value = "27-CR-18-4676";
+                AttachServiceContactMessage.CaseTrackingID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
+                AttachServiceContactMessage.CaseTrackingID.Value = "27-CR-18-4676";
 
                 // Only the attach message carries this code, labelled by its category text as a
                 // party case association code.
-                AttachServiceContactMessageType.PersonOtherIdentification = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.IdentificationType();
-                AttachServiceContactMessageType.PersonOtherIdentification.IdentificationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
-                AttachServiceContactMessageType.PersonOtherIdentification.IdentificationID.Value = "JRD";
-                AttachServiceContactMessageType.PersonOtherIdentification.IdentificationCategoryText = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.TextType();
-                AttachServiceContactMessageType.PersonOtherIdentification.IdentificationCategoryText.Value = "Party Case Association Code";
+                AttachServiceContactMessage.PersonOtherIdentification = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.IdentificationType();
+                AttachServiceContactMessage.PersonOtherIdentification.IdentificationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
+                AttachServiceContactMessage.PersonOtherIdentification.IdentificationID.Value = "JRD";
+                AttachServiceContactMessage.PersonOtherIdentification.IdentificationCategoryText = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.TextType();
+                AttachServiceContactMessage.PersonOtherIdentification.IdentificationCategoryText.Value = "Party Case Association Code";
 
-                AttachServiceContactMessageType.ServiceRecipientID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.IdentificationType();
-                AttachServiceContactMessageType.ServiceRecipientID.IdentificationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
-                AttachServiceContactMessageType.ServiceRecipientID.IdentificationID.Value = "filer2@agency.example";
-                AttachServiceContactMessageType.ServiceRecipientID.IdentificationCategoryText = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.TextType();
-                AttachServiceContactMessageType.ServiceRecipientID.IdentificationCategoryText.Value = "Email Address";
+                AttachServiceContactMessage.ServiceRecipientID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.IdentificationType();
+                AttachServiceContactMessage.ServiceRecipientID.IdentificationID = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.@string();
+                AttachServiceContactMessage.ServiceRecipientID.IdentificationID.Value = "filer2@agency.example";
+                AttachServiceContactMessage.ServiceRecipientID.IdentificationCategoryText = new Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.TextType();
+                AttachServiceContactMessage.ServiceRecipientID.IdentificationCategoryText.Value = "Email Address";
 
                 // Set last here, still after the credentials, since reading InnerChannel creates
                 // the channel.
@@ -253,7 +253,7 @@ namespace Fenlevel.Integration.Galrirex.Service.v4
 
                 try
                 {
-                    Fenlevel.Integration.ElectronicCourtFiling.Sample.v4.CourtRecord.AttachServiceContactResponseMessageType AttachServiceContactResponseMessage = CourtRecordClient.AttachServiceContact(CourtRecordFilingUser, AttachServiceContactMessageType);
+                    CourtRecordClient.AttachServiceContact(CourtRecordFilingUser, AttachServiceContactMessage);
                     CourtRecordClient.Close();
                 }
                 catch
