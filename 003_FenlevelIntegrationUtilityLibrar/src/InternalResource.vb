@@ -336,7 +336,7 @@ Public Class InternalResource
         Public Shared Function GetDirectoryListing(ByVal aobjUri As Uri, Optional ByVal ablnProcessSubdirectories As Boolean = False, Optional ByVal astrFilePrefix As String = "",
                                                    Optional ByVal astrFileExtension As String = "", Optional ByVal astrFolderPrefix As String = "", Optional ByVal astrFileNameContains As String = "") As List(Of FileInfo)
             Dim lstrPath As String
-            Dim lsglListOfFiles As New List(Of FileInfo)
+            Dim lobjListOfFiles As New List(Of FileInfo)
 
             lstrPath = aobjUri.OriginalString
 
@@ -349,9 +349,9 @@ Public Class InternalResource
                 Throw New Exception("Unknown Directory")
             End If
 
-            mFunctionsAndConstants.DoDir(lstrPath, ablnProcessSubdirectories, "", astrFilePrefix, astrFileExtension, astrFolderPrefix, lsglListOfFiles, astrFileNameContains)
+            mFunctionsAndConstants.DoDir(lstrPath, ablnProcessSubdirectories, "", astrFilePrefix, astrFileExtension, astrFolderPrefix, lobjListOfFiles, astrFileNameContains)
 
-            Return lsglListOfFiles
+            Return lobjListOfFiles
 
         End Function
 

@@ -10,12 +10,12 @@ Public Class MqSeries
     ''' </summary>
     Shared Function ConvertMessageIDToString(ByRef abytMessageID() As Byte) As String
 
-        Dim lintUperBound, lintCounter As Integer
+        Dim lintUpperBound, lintCounter As Integer
         Dim lstrMessageID As String
 
-        lintUperBound = UBound(abytMessageID)
+        lintUpperBound = UBound(abytMessageID)
         ConvertMessageIDToString = ""
-        For lintCounter = 0 To lintUperBound
+        For lintCounter = 0 To lintUpperBound
             lstrMessageID = Hex(abytMessageID(lintCounter))
             ' Hex drops leading zeros, so Hex(10) is "A". Padding it to "0A" keeps every byte at
             ' two characters, which ConvertStringToMessageID relies on when it splits the text
@@ -34,13 +34,13 @@ Public Class MqSeries
     ''' </summary>
     Shared Function ConvertMessageIDToString(ByRef astrMessageID As String) As String
 
-        Dim lintUperBound, lintCounter As Integer
+        Dim lintUpperBound, lintCounter As Integer
         Dim lstrMessageID As String
 
 
-        lintUperBound = Len(astrMessageID)
+        lintUpperBound = Len(astrMessageID)
         ConvertMessageIDToString = ""
-        For lintCounter = 1 To lintUperBound
+        For lintCounter = 1 To lintUpperBound
             lstrMessageID = Hex(CByte(Asc(Mid(astrMessageID, lintCounter, 1))))
             If Len(lstrMessageID) < 2 Then
                 lstrMessageID = "0" & lstrMessageID

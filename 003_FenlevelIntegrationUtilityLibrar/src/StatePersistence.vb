@@ -140,9 +140,9 @@ Public Class StatePersistence
         lstrDBName = lRuntime.DocumentElement.SelectSingleNode("Database").InnerText
         lstrServer = lRuntime.DocumentElement.SelectSingleNode("Server").InnerText
         Security.GetSvcAccount(lRuntime.DocumentElement.SelectSingleNode("DBSvcAccount").InnerText, lstrUserName, lstrPassword)
-        Dim lojbXmlResults As XmlDocument
+        Dim lobjXmlResults As XmlDocument
         'Retrieve state from database based upon the identifier passed in
-        lojbXmlResults = InternalResource.Database.ExecuteQuery("SELECT StateInformationID as '@id', " & _
+        lobjXmlResults = InternalResource.Database.ExecuteQuery("SELECT StateInformationID as '@id', " & _
                 "PersistedDateTime as '@persistedDateTime', StateInformation, Comment, PurgeAfterDateTime " & _
                 " FROM StateInformation WHERE StateInformationID = '" & Replace(astrStateInstanceID, "'", "''") & "' " & _
         " FOR XML " & _
@@ -152,20 +152,20 @@ Public Class StatePersistence
 
         ' A Nothing result is treated as no matching row. This overload raises an error, while the
         ' query-string overload returns Nothing.
-        If lojbXmlResults Is Nothing Then
+        If lobjXmlResults Is Nothing Then
             Err.Raise(-1, "StatePersistence.RetrieveState", "No matching StateInformation record")
         End If
         ' FOR XML PATH omits elements for NULL columns. When Comment or PurgeAfterDateTime is
         ' NULL, the ByRef argument keeps whatever value the caller passed in.
-        If Not lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/Comment") Is Nothing Then
-            astrStateComment = lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/Comment").InnerText
+        If Not lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/Comment") Is Nothing Then
+            astrStateComment = lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/Comment").InnerText
         End If
-        If Not lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/PurgeAfterDateTime") Is Nothing Then
-            adtmPurgeAfterDateTime = CDate(lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/PurgeAfterDateTime").InnerText)
+        If Not lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/PurgeAfterDateTime") Is Nothing Then
+            adtmPurgeAfterDateTime = CDate(lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/PurgeAfterDateTime").InnerText)
         End If
-        adtmPersistedDateTime = CDate(lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/@persistedDateTime").InnerText)
+        adtmPersistedDateTime = CDate(lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/@persistedDateTime").InnerText)
         'Return state information
-        Return lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/StateInformation").InnerText
+        Return lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/StateInformation").InnerText
     End Function
     Public Shared Function RetrieveState(ByVal astrQueryString As String, _
                                          ByRef astrStateInstanceID As String, _
@@ -186,9 +186,9 @@ Public Class StatePersistence
         lstrDBName = lRuntime.DocumentElement.SelectSingleNode("Database").InnerText
         lstrServer = lRuntime.DocumentElement.SelectSingleNode("Server").InnerText
         Security.GetSvcAccount(lRuntime.DocumentElement.SelectSingleNode("DBSvcAccount").InnerText, lstrUserName, lstrPassword)
-        Dim lojbXmlResults As XmlDocument
+        Dim lobjXmlResults As XmlDocument
         'Retrieve state from database based upon query string passed in
-        lojbXmlResults = InternalResource.Database.ExecuteQuery("SELECT TOP 1 StateInformationID as '@id', " & _
+        lobjXmlResults = InternalResource.Database.ExecuteQuery("SELECT TOP 1 StateInformationID as '@id', " & _
                 "PersistedDateTime as '@persistedDateTime', StateInformation, Comment, PurgeAfterDateTime " & _
                 " FROM StateInformation WHERE QueryString = '" & Replace(astrQueryString, "'", "''") & "' " & _
                 " ORDER BY PersistedDateTime ASC " & _
@@ -197,21 +197,21 @@ Public Class StatePersistence
         " root('Results')", _
         lstrDBName, lstrServer, lstrUserName, lstrPassword, True, Nothing)
 
-        If lojbXmlResults Is Nothing Then
+        If lobjXmlResults Is Nothing Then
             ' On no match the ByRef arguments are left unchanged.
             Return Nothing
         End If
-        If Not lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/Comment") Is Nothing Then
-            astrStateComment = lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/Comment").InnerText
+        If Not lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/Comment") Is Nothing Then
+            astrStateComment = lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/Comment").InnerText
         End If
-        If Not lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/PurgeAfterDateTime") Is Nothing Then
-            adtmPurgeAfterDateTime = CDate(lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/PurgeAfterDateTime").InnerText)
+        If Not lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/PurgeAfterDateTime") Is Nothing Then
+            adtmPurgeAfterDateTime = CDate(lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/PurgeAfterDateTime").InnerText)
         End If
-        adtmPersistedDateTime = CDate(lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/@persistedDateTime").InnerText)
+        adtmPersistedDateTime = CDate(lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/@persistedDateTime").InnerText)
         ' The matched identifier is handed back so the caller can pass it to ClearState.
-        astrStateInstanceID = lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/@id").InnerText
+        astrStateInstanceID = lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/@id").InnerText
         'Return state information
-        Return lojbXmlResults.DocumentElement.SelectSingleNode("StateInformation/StateInformation").InnerText
+        Return lobjXmlResults.DocumentElement.SelectSingleNode("StateInformation/StateInformation").InnerText
     End Function
     Public Shared Sub ClearState(ByVal astrStateInstanceID As String)
         'Description: Removes the state from the database

@@ -133,7 +133,7 @@ Public Class Xml
 
         Dim dtmOldReadDate As Date
         Dim objTimeStampDoc As XmlDocument
-        Dim strTimetampFullPath As String
+        Dim strTimestampFullPath As String
         Dim dtmLastChanged As Date
         Dim objXmlSchemaSet As XmlSchemaSet
 
@@ -171,11 +171,11 @@ Public Class Xml
         ' C:\run\Prod\Schemas\Order.xsd, LastIndexOf gives 19 and Mid takes the first 19
         ' characters, C:\run\Prod\Schemas. A path with no backslash makes the length -1, and Mid
         ' throws.
-        strTimetampFullPath = Mid(astrFullSchemaPath, 1, Len(astrFullSchemaPath) - (Len(astrFullSchemaPath) - astrFullSchemaPath.LastIndexOf("\")))
+        strTimestampFullPath = Mid(astrFullSchemaPath, 1, Len(astrFullSchemaPath) - (Len(astrFullSchemaPath) - astrFullSchemaPath.LastIndexOf("\")))
         Try
             ' There is one timestamp.Xml per folder. A newer Changed value reloads every cached
             ' schema from that folder on its next request.
-            objTimeStampDoc.Load(strTimetampFullPath & "\timestamp.Xml")
+            objTimeStampDoc.Load(strTimestampFullPath & "\timestamp.Xml")
             ' The root element must be Changed, and its text is converted to Date with the current
             ' culture. A missing file, a missing element or unparsable text all fall back to 1980,
             ' which never triggers a reload.
@@ -319,7 +319,7 @@ Public Class Xml
         Dim dtmOldReadDate As Date
         Dim objTimeStampDoc As XmlDocument
         Dim dtmLastChanged As Date
-        Dim strTimetampFullPath As String
+        Dim strTimestampFullPath As String
         Dim objXslTransform As XslCompiledTransform = Nothing
 
 
@@ -330,12 +330,12 @@ Public Class Xml
         ' backslash spellings of one path share a cache entry.
         astrFullTransformPath = astrFullTransformPath.Replace("/", "\")
 
-        strTimetampFullPath = Mid(astrFullTransformPath, 1, Len(astrFullTransformPath) - (Len(astrFullTransformPath) - astrFullTransformPath.LastIndexOf("\")))
+        strTimestampFullPath = Mid(astrFullTransformPath, 1, Len(astrFullTransformPath) - (Len(astrFullTransformPath) - astrFullTransformPath.LastIndexOf("\")))
         objTimeStampDoc = New XmlDocument
         Try
             ' The timestamp is read before the cache lookup, so a newer value is applied to the
             ' cached entry straight away.
-            objTimeStampDoc.Load(strTimetampFullPath & "\timestamp.Xml")
+            objTimeStampDoc.Load(strTimestampFullPath & "\timestamp.Xml")
             dtmLastChanged = objTimeStampDoc.SelectSingleNode("Changed").InnerText
         Catch objException As Exception
             dtmLastChanged = CDate("01/01/1980 00:00")

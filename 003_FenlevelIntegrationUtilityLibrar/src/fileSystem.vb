@@ -639,8 +639,8 @@ Public Class FileSystem
     ''' DirectoryInfo.Exists is False for a file, so a file path returns False here.
     ''' </summary>
     Public Shared Function FolderExists(ByVal astrPath As String) As Boolean
-        Dim direoryInfo As IO.DirectoryInfo = Microsoft.VisualBasic.FileIO.FileSystem.GetDirectoryInfo(astrPath)
-        If direoryInfo.Exists Then
+        Dim directoryInfo As IO.DirectoryInfo = Microsoft.VisualBasic.FileIO.FileSystem.GetDirectoryInfo(astrPath)
+        If directoryInfo.Exists Then
             Return True
         End If
         Return False
@@ -668,9 +668,9 @@ Public Class FileSystem
     ''' IOException. A missing folder throws "Folder Not Found".
     ''' </summary>
     Public Shared Sub DeleteFolder(ByVal astrPath As String, ByVal ablnRecursive As Boolean)
-        Dim direoryInfo As IO.DirectoryInfo = Microsoft.VisualBasic.FileIO.FileSystem.GetDirectoryInfo(astrPath)
-        If direoryInfo.Exists Then
-            direoryInfo.Delete(ablnRecursive)
+        Dim directoryInfo As IO.DirectoryInfo = Microsoft.VisualBasic.FileIO.FileSystem.GetDirectoryInfo(astrPath)
+        If directoryInfo.Exists Then
+            directoryInfo.Delete(ablnRecursive)
             Exit Sub
         End If
         Throw New System.Exception("Folder Not Found")

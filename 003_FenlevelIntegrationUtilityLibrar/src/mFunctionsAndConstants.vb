@@ -527,20 +527,20 @@ Module mFunctionsAndConstants
         'The GetList function takes the astrDataString and populates objFileInfos, an array of FileStruct
 
         Dim objFileInfos() As FileStruct = Nothing
-        Dim astrRecussaveList() As String
+        Dim strRecordList() As String
 
         'Breaks the astrDataString into a list of string
-        astrRecussaveList = astrDataString.Split(vbCr)
+        strRecordList = astrDataString.Split(vbCr)
 
         'Identifies the file list style (e.g., Unix, Windows, MVS, etc.
         Dim udtFFileListStyle As udtFileListStyle
-        udtFFileListStyle = GuessFileListStyle(astrRecussaveList)
+        udtFFileListStyle = GuessFileListStyle(strRecordList)
 
         Dim strLine As String
         Dim objFileStruct As FileStruct
         Dim lngCount As Integer = 0
 
-        For Each strLine In astrRecussaveList
+        For Each strLine In strRecordList
             ' The listing is split on CR only, so each line after the first keeps its leading LF,
             ' and the piece after the final CR is just that LF. The length test skips that piece.
             ' Lines are parsed only when a style was recognised, so an Unknown listing yields no
