@@ -305,12 +305,12 @@ Public Class FileUpdate
             Dim lintRightBoxWidth As Integer = 146
             Dim lintRightBoxHeight As Integer = 0
 
-            Dim lintFontSize As Integer = 32
+            Dim lintSignFlags As Integer = 32
 
             Dim lstrUser As String = ""
             Dim lstrDomain As String = ""
             Dim lstrPwd As String = ""
-            Dim lintPosition As Integer = 0
+            Dim lintResult As Integer = 0
             Dim lintLines As Integer = 0
 
 
@@ -509,20 +509,20 @@ Public Class FileUpdate
             objSAPI = New SAPILib.SAPICrypt
             ' Every SAPI call returns 0 on success. Any other code aborts the method, with the
             ' code shown in hex in the message.
-            lintPosition = objSAPI.Init()
-            If lintPosition <> 0 Then Throw New System.Exception(String.Format("Failed to initialize SAPI ({0})", lintPosition.ToString("X")))
+            lintResult = objSAPI.Init()
+            If lintResult <> 0 Then Throw New System.Exception(String.Format("Failed to initialize SAPI ({0})", lintResult.ToString("X")))
 
-            lintPosition = objSAPI.HandleAcquire(hSes)
-            If lintPosition <> 0 Then Throw New System.Exception(String.Format("Failed in SAPIHandleAcquire() ({0})", lintPosition.ToString("X")))
+            lintResult = objSAPI.HandleAcquire(hSes)
+            If lintResult <> 0 Then Throw New System.Exception(String.Format("Failed in SAPIHandleAcquire() ({0})", lintResult.ToString("X")))
 
-            lintPosition = objSAPI.Logon(hSes, lstrUser, lstrDomain, lstrPwd)
-            If lintPosition <> 0 Then Throw New System.Exception(String.Format("Failed to authenticate user ({0})", lintPosition.ToString("X")))
+            lintResult = objSAPI.Logon(hSes, lstrUser, lstrDomain, lstrPwd)
+            If lintResult <> 0 Then Throw New System.Exception(String.Format("Failed to authenticate user ({0})", lintResult.ToString("X")))
 
-            lintPosition = objSAPI.GraphicSigImageGUISelect(hSes, 255, 0, SAPILib.SAPI_ENUM_GR_IMG_SELECT_MODE.SAPI_ENUM_GR_IMG_SEL_MODE_SELECT, hGrImg)
-            If lintPosition <> 0 Then Throw New System.Exception(String.Format("Failed in SAPIGraphicSigImageGUISelect() ({0})", lintPosition.ToString("X")))
+            lintResult = objSAPI.GraphicSigImageGUISelect(hSes, 255, 0, SAPILib.SAPI_ENUM_GR_IMG_SELECT_MODE.SAPI_ENUM_GR_IMG_SEL_MODE_SELECT, hGrImg)
+            If lintResult <> 0 Then Throw New System.Exception(String.Format("Failed in SAPIGraphicSigImageGUISelect() ({0})", lintResult.ToString("X")))
 
-            lintPosition = objSAPI.GraphicSigImageSetDefaultEx(hSes, hGrImg, 0)
-            If lintPosition <> 0 Then Throw New System.Exception(String.Format("Failed in SAPIGraphicSigImageSetDefaultEx() ({0})", lintPosition.ToString("X")))
+            lintResult = objSAPI.GraphicSigImageSetDefaultEx(hSes, hGrImg, 0)
+            If lintResult <> 0 Then Throw New System.Exception(String.Format("Failed in SAPIGraphicSigImageSetDefaultEx() ({0})", lintResult.ToString("X")))
 
 
             ofs = New SAPILib.SigFieldSettings
@@ -545,8 +545,8 @@ Public Class FileUpdate
             tf.ExtTimeFormat = SAPILib.SAPI_ENUM_EXTENDED_TIME_FORMAT.SAPI_ENUM_EXTENDED_TIME_FORMAT_GMT
             ofs.TimeFormat = tf
             'Sign document with Approved signature
-            lintPosition = objSAPI.SignatureFieldCreateSign(hSes, SAPILib.SAPI_ENUM_FILE_TYPE.SAPI_ENUM_FILE_ADOBE, lstrStampedFilePath, ofs, lintFontSize, Nothing)
-            If lintPosition <> 0 Then Throw New System.Exception(String.Format("Failed in SAPISignatureFieldCreateSign() ({0})", lintPosition.ToString("X")))
+            lintResult = objSAPI.SignatureFieldCreateSign(hSes, SAPILib.SAPI_ENUM_FILE_TYPE.SAPI_ENUM_FILE_ADOBE, lstrStampedFilePath, ofs, lintSignFlags, Nothing)
+            If lintResult <> 0 Then Throw New System.Exception(String.Format("Failed in SAPISignatureFieldCreateSign() ({0})", lintResult.ToString("X")))
 
             'Get the number of signatures on the signed doc
             Dim lobjSignedFileStream As FileStream
@@ -568,8 +568,8 @@ Public Class FileUpdate
             ' If nothing was added, signing runs once more. A failure on that second call
             ' throws, but its result is not counted again.
             If lintPreSignatureCount = lintPostSignatureCount Then
-                lintPosition = objSAPI.SignatureFieldCreateSign(hSes, SAPILib.SAPI_ENUM_FILE_TYPE.SAPI_ENUM_FILE_ADOBE, lstrStampedFilePath, ofs, lintFontSize, Nothing)
-                If lintPosition <> 0 Then Throw New System.Exception(String.Format("Failed in SAPISignatureFieldCreateSign() ({0})", lintPosition.ToString("X")))
+                lintResult = objSAPI.SignatureFieldCreateSign(hSes, SAPILib.SAPI_ENUM_FILE_TYPE.SAPI_ENUM_FILE_ADOBE, lstrStampedFilePath, ofs, lintSignFlags, Nothing)
+                If lintResult <> 0 Then Throw New System.Exception(String.Format("Failed in SAPISignatureFieldCreateSign() ({0})", lintResult.ToString("X")))
             End If
 
             ' The result is read back from the stamped and signed file before both temp files
@@ -579,8 +579,8 @@ Public Class FileUpdate
             FileSystem.DeleteFile(lstrStampedFilePath)
             FileSystem.DeleteFile(lstrFilePath)
 
-            lintPosition = objSAPI.Logoff(hSes)
-            If lintPosition <> 0 Then Throw New System.Exception(String.Format("Failed in Logoff ({0})", lintPosition.ToString("X")))
+            lintResult = objSAPI.Logoff(hSes)
+            If lintResult <> 0 Then Throw New System.Exception(String.Format("Failed in Logoff ({0})", lintResult.ToString("X")))
 
 
             lobjStamp.Dispose()

@@ -16,11 +16,11 @@ Public Class Ftp
  Optional ByVal astrFolderPrefix As String = "",
  Optional ByVal astrFileNameContains As String = "") As List(Of FileInfo)
 
-		Dim lstFolders As New List(Of FileInfo)
+		Dim lstFiles As New List(Of FileInfo)
 
-		DoDir(aobjUri.OriginalString, astrUser, astrPassword, ablnProcessSubdirectories, "", astrFilePrefix, astrFileExtension, astrFolderPrefix, lstFolders, False, astrFileNameContains, Nothing)
+		DoDir(aobjUri.OriginalString, astrUser, astrPassword, ablnProcessSubdirectories, "", astrFilePrefix, astrFileExtension, astrFolderPrefix, lstFiles, False, astrFileNameContains, Nothing)
 
-		Return lstFolders
+		Return lstFiles
 
 	End Function
 
@@ -689,7 +689,7 @@ Public Class Ftp
 	 Optional ByVal astrFolderPrefix As String = "",
 	 Optional ByVal astrFileNameContains As String = "") As List(Of FileInfo)
 
-		Dim lstFolders As New List(Of FileInfo)
+		Dim lstFiles As New List(Of FileInfo)
 
 		ServicePointManager.ServerCertificateValidationCallback = AddressOf ValidateCertificate
 
@@ -698,9 +698,9 @@ Public Class Ftp
 		If aobjCertificate Is Nothing Then Throw New Exception("Certificate Required")
 
 		DoDir(aobjUri.OriginalString, astrUser, astrPassword, ablnProcessSubdirectories, "", astrFilePrefix,
-		 astrFileExtension, astrFolderPrefix, lstFolders, True, astrFileNameContains, aobjCertificate)
+		 astrFileExtension, astrFolderPrefix, lstFiles, True, astrFileNameContains, aobjCertificate)
 
-		Return lstFolders
+		Return lstFiles
 
 	End Function
 

@@ -225,7 +225,7 @@ Public Class SvcAccount
     Dim objBuffer() As Byte
     Dim objIV As Byte() = Nothing
     Dim objCipherBytes As Byte() = Nothing
-    Dim strJson As String
+    Dim strXml As String
     Dim objKey As Byte()
     Dim objConfigDoc As XmlDocument
 
@@ -249,11 +249,11 @@ Public Class SvcAccount
     ' The split uses a 16-byte IV length, matching the 16-byte IV that Save merges in front of
     ' encrypted passwords.
     Encryption.SplitIVandCipher(objBuffer, 16, objIV, objCipherBytes)
-    strJson = Encryption.Decrypt(objCipherBytes, objKey, objIV)
+    strXml = Encryption.Decrypt(objCipherBytes, objKey, objIV)
     objConfigDoc = New XmlDocument
     ' The decrypted text is loaded as XML. Every setting read below must be present, because a
     ' missing node makes InnerText throw a NullReferenceException.
-    objConfigDoc.LoadXml(strJson)
+    objConfigDoc.LoadXml(strXml)
 
     strMqUserId = objConfigDoc.DocumentElement.SelectSingleNode("UserID").InnerText
     strMqPassword = objConfigDoc.DocumentElement.SelectSingleNode("Password").InnerText
@@ -414,7 +414,7 @@ Public Class SvcAccount
     Dim objBuffer() As Byte
     Dim objIV As Byte() = Nothing
     Dim objCipherBytes As Byte() = Nothing
-    Dim strJson As String
+    Dim strXml As String
     Dim objKey As Byte()
     Dim objDoc As XmlDocument
 
@@ -433,9 +433,9 @@ Public Class SvcAccount
 
     objKey = KeyManager.Read(Environ("FENLEVELRunDir") & "\" & ProgramExecution.GetRuntimeEnvironment & "\ConfigFiles\IB.Key", KeyManager.DpapiProtectionScope.CurrentUser)
     Encryption.SplitIVandCipher(objBuffer, 16, objIV, objCipherBytes)
-    strJson = Encryption.Decrypt(objCipherBytes, objKey, objIV)
+    strXml = Encryption.Decrypt(objCipherBytes, objKey, objIV)
     objDoc = New XmlDocument
-    objDoc.LoadXml(strJson)
+    objDoc.LoadXml(strXml)
 
     strMqUserId = objDoc.DocumentElement.SelectSingleNode("UserID").InnerText
     strMqPassword = objDoc.DocumentElement.SelectSingleNode("Password").InnerText
@@ -587,7 +587,7 @@ Public Class SvcAccount
     Dim objBuffer() As Byte
     Dim objIV As Byte() = Nothing
     Dim objCipherBytes As Byte() = Nothing
-    Dim strJson As String
+    Dim strXml As String
     Dim objKey As Byte()
     Dim objDoc As XmlDocument
 
@@ -606,9 +606,9 @@ Public Class SvcAccount
 
     objKey = KeyManager.Read(Environ("FENLEVELRunDir") & "\" & ProgramExecution.GetRuntimeEnvironment & "\ConfigFiles\IB.Key", KeyManager.DpapiProtectionScope.CurrentUser)
     Encryption.SplitIVandCipher(objBuffer, 16, objIV, objCipherBytes)
-    strJson = Encryption.Decrypt(objCipherBytes, objKey, objIV)
+    strXml = Encryption.Decrypt(objCipherBytes, objKey, objIV)
     objDoc = New XmlDocument
-    objDoc.LoadXml(strJson)
+    objDoc.LoadXml(strXml)
 
     strMqUserId = objDoc.DocumentElement.SelectSingleNode("UserID").InnerText
     strMqPassword = objDoc.DocumentElement.SelectSingleNode("Password").InnerText
