@@ -68,15 +68,14 @@ Public Class Xml
         ' must match the node's namespace.
         Dim objTextReader As New StringReader(aobjXmlNode.OuterXml)
         Dim objSerializer As New XmlSerializer(atypObjectType)
-        Dim objObject = objSerializer.Deserialize(objTextReader)
-        Return objObject
+        Return objSerializer.Deserialize(objTextReader)
 
     End Function
 
     Public Shared Function DeSerializeXmlToType(ByVal aobjXmlDoc As XmlDocument, ByVal atypObjectType As Type) As Object
 
         ' A document with no root element makes DocumentElement Nothing, and the call throws.
-        Return DeSerializeXmlToType(CType(aobjXmlDoc.DocumentElement, XmlNode), atypObjectType)
+        Return DeSerializeXmlToType(aobjXmlDoc.DocumentElement, atypObjectType)
 
     End Function
 

@@ -18,8 +18,7 @@ Public Class FileSystem
         If audtFileType = PageCountFileType.Tiff Or audtFileType = PageCountFileType.Jpeg Then
             Using objImage As System.Drawing.Image = System.Drawing.Image.FromStream(aobjStream)
                 ' A multi-page TIFF reports one frame per page along the Page dimension.
-                Dim count As Integer = objImage.GetFrameCount(System.Drawing.Imaging.FrameDimension.Page)
-                Return count
+                Return objImage.GetFrameCount(System.Drawing.Imaging.FrameDimension.Page)
             End Using
         ElseIf audtFileType = PageCountFileType.Pdf Then
             ' iTextSharp parses the PDF structure, so a damaged or non-PDF stream throws here
