@@ -388,8 +388,8 @@ Public Class FileUpdate
                 lobjTextField.Text = astrLeftStampText
                 lobjTextField.FontSize = aintFontSize
                 lobjTextField.TextColor = BaseColor.BLACK
-                ' 4096 is the multiline option, so the vbCrLf breaks in the text are kept.
-                lobjTextField.Options = 4096
+                ' The multiline option keeps the vbCrLf breaks in the text.
+                lobjTextField.Options = TextField.MULTILINE
                 lobjTextField.SetExtraMargin(0, 0)
                 lobjTextField.Alignment = PdfFormField.Q_LEFT
                 lobjPdfAppearance = lobjTextField.GetAppearance()
@@ -439,7 +439,7 @@ Public Class FileUpdate
                 ' still sets the box height.
                 lobjTextField.FontSize = 8
                 lobjTextField.TextColor = BaseColor.BLACK
-                lobjTextField.Options = 4096
+                lobjTextField.Options = TextField.MULTILINE
                 lobjTextField.SetExtraMargin(0, 0)
                 lobjTextField.Alignment = PdfFormField.Q_CENTER
                 lobjPdfAppearance = lobjTextField.GetAppearance()
@@ -481,7 +481,7 @@ Public Class FileUpdate
             lobjTextField2.Text = astrRightStampText
             lobjTextField2.FontSize = 8
             lobjTextField2.TextColor = BaseColor.BLACK
-            lobjTextField2.Options = 4096
+            lobjTextField2.Options = TextField.MULTILINE
             lobjTextField2.SetExtraMargin(0, 0)
             lobjTextField2.Alignment = PdfFormField.Q_RIGHT
             lobjPdfAppearance = lobjTextField2.GetAppearance()

@@ -122,7 +122,7 @@ Public Class MqSeries
             If ablnReply Then
                 lobjMessage.MessageType = MQC.MQMT_REPLY
             Else
-                lobjMessage.MessageType = 8   ' Means no reply required
+                lobjMessage.MessageType = MQC.MQMT_DATAGRAM   ' Means no reply required
             End If
             If ablnPersistant Then
                 lobjMessage.Persistence = MQC.MQPER_PERSISTENT

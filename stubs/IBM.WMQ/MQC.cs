@@ -20,6 +20,7 @@ namespace IBM.WMQ
 
         public const int MQMT_REQUEST = 1;
         public const int MQMT_REPLY = 2;
+        public const int MQMT_DATAGRAM = 8;
         public const int MQPER_NOT_PERSISTENT = 0;
         public const int MQPER_PERSISTENT = 1;
         public const int MQEI_UNLIMITED = -1;

@@ -14,7 +14,7 @@ namespace IBM.WMQ
 
         public string Format { get; set; } = "        ";
         public int Priority { get; set; }
-        public int MessageType { get; set; } = 8;
+        public int MessageType { get; set; } = MQC.MQMT_DATAGRAM;
         public int Persistence { get; set; }
         public int Expiry { get; set; } = MQC.MQEI_UNLIMITED;
         public int CharacterSet { get; set; } = 1208;
