@@ -1,6 +1,6 @@
 // Stand-in for the maker's internal resource web service (InternalResourceV4/InternalResourceService.svc)
 // and the SQL Server behind it, for the utility library's InternalResource calls. A plain
-// HttpListener reads the SOAP request by local names (see ../shared/PLAN.md: Mono's ServiceHost
+// HttpListener reads the SOAP request by local names (Mono's ServiceHost
 // can't be used), decrypts the request message, carries it out and answers with the encrypted
 // response message the library reads back. SQL runs on SQLite files (one per database name) in the
 // data folder, made from seed.sql; FOR XML PATH(...), root(...) and TOP n become the same XML.
