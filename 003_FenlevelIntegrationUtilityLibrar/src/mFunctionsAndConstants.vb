@@ -228,10 +228,10 @@ Module mFunctionsAndConstants
     ''' <remarks>First devloped on 2011-07-01 and modified 2012-06-07</remarks>
     Sub DoDir(ByVal astrPath As String, ByVal ablnProcessSubdirectories As Boolean, ByVal astrRelPath As String, ByVal astrFilePrefix As String, ByVal astrFileExtension As String, _
               ByVal astrFolderPrefix As String, ByRef aobjFileInfos As List(Of FileInfo), ByVal astrFileNameContains As String)
-        Dim astrFileName As String = String.Empty
+        Dim strFileName As String = String.Empty
         Dim strRelPath As String
-        Dim ablnExclude As Boolean
-        Dim ablnInclude As Boolean
+        Dim blnNameMatches As Boolean
+        Dim blnFolderMatches As Boolean
         Dim objFileInfo As FileInfo
         Dim objSystemFileInfo As System.IO.FileInfo
         Dim strFolder As String
@@ -239,30 +239,30 @@ Module mFunctionsAndConstants
         ''Looks at the files in the current path.  Excludes any files that do not match the extension and/or prefix.
         For Each strFilePath As String In System.IO.Directory.GetFiles(astrPath)
             ''Returns the file name is this path is a file (i.e. such as /currenfolder/mydocument.txt v. just a directory (/currentfolder)
-            astrFileName = GetDirNameFromPath(strFilePath)
+            strFileName = GetDirNameFromPath(strFilePath)
             ''Updates the relative path if this is a recall of the DoDir function for processing a subsequent directory
             If astrRelPath.Length > 0 Then
                 ' Relative paths are joined with backslashes and start below the folder given to
                 ' the first call, for example "sub\a.txt".
-                strRelPath = astrRelPath & "\" & astrFileName
+                strRelPath = astrRelPath & "\" & strFileName
             Else
-                strRelPath = astrFileName
+                strRelPath = strFileName
             End If
 
             ''Gets the current folder path
             strFolder = GetDirNameFromPath(astrPath)
 
             ''Initializes filter on file name pattern
-            ablnExclude = True
+            blnNameMatches = True
 
             ''Checks to see if file prefix is in place
             If astrFilePrefix.Length > 0 Then
-                ' ablnExclude stays True only while every name filter passes; a failing filter
+                ' blnNameMatches stays True only while every name filter passes; a failing filter
                 ' sets it False and the file is skipped. Comparisons ignore case, and an empty
                 ' filter string turns its test off. None of the filter strings may be Nothing,
                 ' because Length is read on each.
-                If UCase(astrFilePrefix) <> UCase(Mid(astrFileName, 1, astrFilePrefix.Length)) Then
-                    ablnExclude = False
+                If UCase(astrFilePrefix) <> UCase(Mid(strFileName, 1, astrFilePrefix.Length)) Then
+                    blnNameMatches = False
                 End If
             End If
 
@@ -270,37 +270,37 @@ Module mFunctionsAndConstants
             If astrFileExtension.Length > 0 Then
                 ' GetFileExtension returns everything after the first dot, so for "a.tar.gz" the
                 ' compared text is "tar.gz", and a filter of "gz" does not match.
-                If UCase(astrFileExtension) <> UCase(GetFileExtension(astrFileName)) Then
-                    ablnExclude = False
+                If UCase(astrFileExtension) <> UCase(GetFileExtension(strFileName)) Then
+                    blnNameMatches = False
                 End If
             End If
 
             ''Checks if file name contains any text
-            If astrFileNameContains.Length > 0 AndAlso Not UCase(astrFileName).Contains(UCase(astrFileNameContains)) Then
-                ablnExclude = False
+            If astrFileNameContains.Length > 0 AndAlso Not UCase(strFileName).Contains(UCase(astrFileNameContains)) Then
+                blnNameMatches = False
             End If
 
-            ' ablnInclude carries the folder test. strFolder is only the last segment of astrPath,
+            ' blnFolderMatches carries the folder test. strFolder is only the last segment of astrPath,
             ' so the prefix is matched against the file's own folder name, not against the
             ' relative path.
-            ablnInclude = True
+            blnFolderMatches = True
             ''Then it will proceed to look at the folder prefix and must match in order for the file to remain in the list
             If astrFolderPrefix.Length > 0 Then
                 If UCase(astrFolderPrefix) <> UCase(Mid(strFolder, 1, astrFolderPrefix.Length)) Then
-                    ablnInclude = False
+                    blnFolderMatches = False
                 End If
             End If
 
             ''Installs FileInfo object if appropriate
-            If ablnExclude = True And ablnInclude = True Then
+            If blnNameMatches = True And blnFolderMatches = True Then
                 ''Gets date/time for file
-                objSystemFileInfo = New System.IO.FileInfo(astrPath & "\" & astrFileName)
+                objSystemFileInfo = New System.IO.FileInfo(astrPath & "\" & strFileName)
 
                 objFileInfo = New FileInfo
-                objFileInfo.Path = astrPath & "\" & astrFileName
+                objFileInfo.Path = astrPath & "\" & strFileName
                 objFileInfo.FolderPath = astrPath
                 objFileInfo.RelativePath = strRelPath
-                objFileInfo.Name = astrFileName
+                objFileInfo.Name = strFileName
 
                 ''Add 2011/06/03
                 objFileInfo.ModifiedDate = objSystemFileInfo.LastWriteTime
@@ -317,16 +317,16 @@ Module mFunctionsAndConstants
             ' is traversed whatever its name, so matching folders deeper down are still reached.
             For Each strFilePath As String In System.IO.Directory.GetDirectories(astrPath)
 
-                astrFileName = GetDirNameFromPath(strFilePath)
+                strFileName = GetDirNameFromPath(strFilePath)
 
                 ''Updates the relative path if this is a recall of the DoDir function for processing a subsequent directory
                 If astrRelPath.Length > 0 Then
-                    strRelPath = astrRelPath & "\" & astrFileName
+                    strRelPath = astrRelPath & "\" & strFileName
                 Else
-                    strRelPath = astrFileName
+                    strRelPath = strFileName
                 End If
 
-                DoDir(astrPath & "\" & astrFileName, ablnProcessSubdirectories, strRelPath, astrFilePrefix, astrFileExtension, astrFolderPrefix, aobjFileInfos, astrFileNameContains)
+                DoDir(astrPath & "\" & strFileName, ablnProcessSubdirectories, strRelPath, astrFilePrefix, astrFileExtension, astrFolderPrefix, aobjFileInfos, astrFileNameContains)
             Next
         End If
     End Sub
@@ -358,8 +358,8 @@ Module mFunctionsAndConstants
         Dim objFileInfos() As FileStruct
         Dim objFileInfo As FileStruct
         Dim strRelPath As String
-        Dim ablnExclude As Boolean
-        Dim ablnInclude As Boolean
+        Dim blnNameMatches As Boolean
+        Dim blnFolderMatches As Boolean
         Dim strFolder As String
         Dim objReturningFileInfo As New FileInfo
         Dim objCollection As X509CertificateCollection
@@ -446,28 +446,28 @@ Module mFunctionsAndConstants
                             End If
                         Else
                             'Initializes filter on file name pattern
-                            ablnExclude = True
+                            blnNameMatches = True
 
                             'Checks to see if file prefix is in place
                             If astrFilePrefix.Length > 0 Then
                                 If UCase(astrFilePrefix) <> UCase(Mid(objFileInfo.Name, 1, astrFilePrefix.Length)) Then
-                                    ablnExclude = False
+                                    blnNameMatches = False
                                 End If
                             End If
 
                             'Checks to see if file extension is in place
                             If astrFileExtension.Length > 0 Then
                                 If UCase(astrFileExtension) <> UCase(GetFileExtension(objFileInfo.Name)) Then
-                                    ablnExclude = False
+                                    blnNameMatches = False
                                 End If
                             End If
 
                             'Checks if file name contains any text
                             If astrFileNameContains.Length > 0 AndAlso Not UCase(objFileInfo.Name).Contains(UCase(astrFileNameContains)) Then
-                                ablnExclude = False
+                                blnNameMatches = False
                             End If
 
-                            ablnInclude = True
+                            blnFolderMatches = True
 
                             ' The folder prefix is tested only against the last segment of this
                             ' URI. A file is kept when its own folder's name matches, whatever its
@@ -477,12 +477,12 @@ Module mFunctionsAndConstants
                             'Then it will proceed to look at the folder prefix and must match in order for the file to remain in the list
                             If astrFolderPrefix.Length > 0 Then
                                 If UCase(astrFolderPrefix) <> UCase(Mid(strFolder, 1, astrFolderPrefix.Length)) Then
-                                    ablnInclude = False
+                                    blnFolderMatches = False
                                 End If
                             End If
 
                             'Installs FileInfo object if appropriate
-                            If ablnExclude = True And ablnInclude = True Then
+                            If blnNameMatches = True And blnFolderMatches = True Then
                                 objReturningFileInfo = New FileInfo
                                 If astrFtpUri.Contains("/'") Then
                                     objReturningFileInfo.Path = Mid(astrFtpUri, 1, InStr(astrFtpUri, "/'")) & objFileInfo.Name
