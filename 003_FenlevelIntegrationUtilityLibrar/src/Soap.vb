@@ -652,14 +652,14 @@ Public Class Soap
 
         ' The single body element is wrapped in a one-element array so the array overload can
         ' build the envelope.
-        Dim aobjXmlBodyElements(0) As XmlElement
+        Dim objXmlBodyElements(0) As XmlElement
 
-        aobjXmlBodyElements(0) = aobjXmlBodyElement
+        objXmlBodyElements(0) = aobjXmlBodyElement
 
         Return CreateSoapEnvelope(astrAction, _
                                   aobjXmlToEndpointReferenceNode, _
                                   audtSoapMessageVersion, _
-                                  aobjXmlBodyElements, _
+                                  objXmlBodyElements, _
                                   aobjXmlOtherHeaderElements, _
                                   aobjXmlUsernameTokenNode, _
                                   astrRelatesToMessageID, _

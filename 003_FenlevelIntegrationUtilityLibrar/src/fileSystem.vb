@@ -484,7 +484,7 @@ Public Class FileSystem
     Public Shared Sub SaveFile(aobjUri As Uri, astrFileContents As String, ablnAllowOverwrite As Boolean)
 
         'Create a 2K buffer.
-        Dim abytBuffer(2047) As Byte
+        Dim bytBuffer(2047) As Byte
 
         ' The existence check must come before the FileStream below is opened, because
         ' FileMode.Create empties an existing file as soon as it is opened.
@@ -500,19 +500,19 @@ Public Class FileSystem
         End If
 
         'Create the file.
-        Dim afileStream As New FileStream(aobjUri.OriginalString, FileMode.Create, FileAccess.Write, FileShare.Write)
+        Dim objFileStream As New FileStream(aobjUri.OriginalString, FileMode.Create, FileAccess.Write, FileShare.Write)
         Try
             ' A StreamWriter over a stream writes UTF-8 without a byte-order mark, so the saved text
             ' is always in that encoding.
-            Dim astreamWriter As New StreamWriter(afileStream)
-            astreamWriter.Write(astrFileContents)
+            Dim objStreamWriter As New StreamWriter(objFileStream)
+            objStreamWriter.Write(astrFileContents)
             ' Only the file stream is closed below, and closing it does not flush the writer, so text
             ' still buffered in the StreamWriter would be lost without this Flush.
-            astreamWriter.Flush()
+            objStreamWriter.Flush()
 
         Finally
             'Clean-up, also when the write fails.
-            afileStream.Close()
+            objFileStream.Close()
         End Try
     End Sub
     ''' <summary>
@@ -522,26 +522,26 @@ Public Class FileSystem
     Public Shared Sub SaveFile(aobjUri As Uri, aobjMemoryStream As MemoryStream, ablnAllowOverwrite As Boolean)
 
         'Create a 2K buffer.
-        Dim abytBuffer(2047) As Byte
-        Dim aintReadBytes As Integer = 0
+        Dim bytBuffer(2047) As Byte
+        Dim intReadBytes As Integer = 0
 
         'Create binary reader for processing the contents of the stream.
-        Dim aobjBinaryReader As New BinaryReader(aobjMemoryStream)
+        Dim objBinaryReader As New BinaryReader(aobjMemoryStream)
 
         ' Checked before the FileStream below is opened with FileMode.Create, which would
         ' otherwise already have emptied the existing file.
         If ablnAllowOverwrite = False Then
-            Dim astrExistingFile As String
+            Dim strExistingFile As String
             'Check if file already exists.
-            astrExistingFile = Dir(aobjUri.OriginalString, vbNormal)
-            If Len(astrExistingFile) > 0 Then
+            strExistingFile = Dir(aobjUri.OriginalString, vbNormal)
+            If Len(strExistingFile) > 0 Then
                 Throw New Exception("Existing file cannot be overwritten: " & aobjUri.OriginalString)
             End If
         End If
 
         'Create the file.
-        Dim afileStream As New FileStream(aobjUri.OriginalString, FileMode.Create, FileAccess.Write, FileShare.Write)
-        Dim abinaryWriter As New BinaryWriter(afileStream)
+        Dim objFileStream As New FileStream(aobjUri.OriginalString, FileMode.Create, FileAccess.Write, FileShare.Write)
+        Dim objBinaryWriter As New BinaryWriter(objFileStream)
         Try
             ' Rewinds so the whole stream is saved even if the caller left the position at its end,
             ' for example right after filling it.
@@ -551,20 +551,20 @@ Public Class FileSystem
             Do
                 ' Read returns 0 only at end of stream. The last pass writes zero bytes, which changes
                 ' nothing, and then ends the loop.
-                aintReadBytes = aobjBinaryReader.Read(abytBuffer, 0, abytBuffer.Length)
-                abinaryWriter.Write(abytBuffer, 0, aintReadBytes)
-            Loop While aintReadBytes > 0
+                intReadBytes = objBinaryReader.Read(bytBuffer, 0, bytBuffer.Length)
+                objBinaryWriter.Write(bytBuffer, 0, intReadBytes)
+            Loop While intReadBytes > 0
 
             'Clean-up.
-            abinaryWriter.Flush()
+            objBinaryWriter.Flush()
         Finally
             ' Only the file stream is closed, also when the copy fails. The reader and writer are
             ' not closed, so the caller's memory stream stays open, with its position left at its
             ' end.
-            afileStream.Close()
+            objFileStream.Close()
         End Try
-        abinaryWriter = Nothing
-        aobjBinaryReader = Nothing
+        objBinaryWriter = Nothing
+        objBinaryReader = Nothing
     End Sub
     ''' <summary>
     ''' Loads the whole file into memory, so a large file costs its full size in RAM. FileMode.Open
@@ -573,40 +573,40 @@ Public Class FileSystem
     Public Shared Function GetFile(aobjUri As Uri) As MemoryStream
 
         'Create a 2K buffer.
-        Dim abytBuffer(2047) As Byte
-        Dim aintReadBytes As Integer = 0
+        Dim bytBuffer(2047) As Byte
+        Dim intReadBytes As Integer = 0
 
         'Open the file for reading.
-        Dim afileStream As New FileStream(aobjUri.OriginalString, FileMode.Open, System.IO.FileAccess.Read)
-        Dim amemoryStream As New MemoryStream()
+        Dim objFileStream As New FileStream(aobjUri.OriginalString, FileMode.Open, System.IO.FileAccess.Read)
+        Dim objMemoryStream As New MemoryStream()
 
         'Read file contents into the memory stream...
-        afileStream.Position = 0
+        objFileStream.Position = 0
 
         'Copy contents to the memory stream.
         Try
             Do
                 ' Read returns 0 only at end of file, which ends the copy. The last pass writes zero
                 ' bytes.
-                aintReadBytes = afileStream.Read(abytBuffer, 0, abytBuffer.Length)
-                amemoryStream.Write(abytBuffer, 0, aintReadBytes)
-            Loop While aintReadBytes > 0
+                intReadBytes = objFileStream.Read(bytBuffer, 0, bytBuffer.Length)
+                objMemoryStream.Write(bytBuffer, 0, intReadBytes)
+            Loop While intReadBytes > 0
 
         Finally
             'Clean-up, also when a read fails.
-            afileStream.Close()
+            objFileStream.Close()
         End Try
-        afileStream = Nothing
+        objFileStream = Nothing
         ' After the copy, the returned stream's position is at its end. Callers must set Position
         ' to 0 before reading, or they read nothing.
-        Return amemoryStream
+        Return objMemoryStream
     End Function
     ''' <summary>
     ''' The list starts empty and is returned as DoDir leaves it, so it may come back empty. The
     ''' filter arguments are passed through as given, and empty strings are their defaults.
     ''' </summary>
     Public Shared Function GetDirectoryListing(ByVal aobjUri As Uri, Optional ByVal ablnProcessSubdirectories As Boolean = False, Optional ByVal astrFilePrefix As String = "", Optional astrFileExtension As String = "", Optional astrFolderPrefix As String = "", Optional astrFileNameContains As String = "") As System.Collections.Generic.List(Of FileInfo)
-        Dim alistFileInfo As New System.Collections.Generic.List(Of FileInfo)
+        Dim lstFiles As New System.Collections.Generic.List(Of FileInfo)
 
         ' Only paths starting with two backslashes get past this check, so drive-letter paths are
         ' rejected before any disk access. Mid on a string shorter than two characters returns
@@ -618,11 +618,11 @@ Public Class FileSystem
         ' Directory" covers both a missing share and an unreadable one.
         If System.IO.Directory.Exists(aobjUri.OriginalString) Then
             'Retrieve files...
-            DoDir(aobjUri.OriginalString, ablnProcessSubdirectories, "", astrFilePrefix, astrFileExtension, astrFolderPrefix, alistFileInfo, astrFileNameContains)
+            DoDir(aobjUri.OriginalString, ablnProcessSubdirectories, "", astrFilePrefix, astrFileExtension, astrFolderPrefix, lstFiles, astrFileNameContains)
         Else
             Throw New System.Exception("Unknown Directory")
         End If
-        Return alistFileInfo
+        Return lstFiles
     End Function
     ''' <summary>
     ''' FileInfo.Exists is False for a directory, so a folder path returns False here.
