@@ -314,9 +314,9 @@ Public Class Ftp
 		Dim strTempDir As String = Environ("FENLEVELRunDir") & "\" & ProgramExecution.GetRuntimeEnvironment() & "\AppFiles\Temp"
 		Dim strResults As String
 		Dim strBatchFile As String
-		Dim objp As Process
-		Dim objpi As ProcessStartInfo
-		Dim objBatchResult As String
+		Dim objProcess As Process
+		Dim objProcessStartInfo As ProcessStartInfo
+		Dim strBatchResult As String
 		Dim objResults As List(Of FileInfo)
 		Dim objStreamReaderStdOutput As StreamReader
 		Dim objStreamReaderStdError As StreamReader
@@ -381,30 +381,30 @@ Public Class Ftp
 			strBatchFile = "FTP -s:" & strTempDir & "\" & strTempFile & ".txt"
 			FileSystem.SaveFile(New Uri(strTempDir & "\" & strTempFile & ".bat"), strBatchFile, True)
 
-			objp = New Process
-			objpi = New ProcessStartInfo
-			objpi.WindowStyle = ProcessWindowStyle.Hidden
-			objpi.FileName = "cmd.exe"
-			objpi.Arguments = "/c " & strTempDir & "\" & strTempFile & ".bat"
-			objpi.RedirectStandardOutput = True
-			objpi.RedirectStandardError = True
-			objpi.UseShellExecute = False
+			objProcess = New Process
+			objProcessStartInfo = New ProcessStartInfo
+			objProcessStartInfo.WindowStyle = ProcessWindowStyle.Hidden
+			objProcessStartInfo.FileName = "cmd.exe"
+			objProcessStartInfo.Arguments = "/c " & strTempDir & "\" & strTempFile & ".bat"
+			objProcessStartInfo.RedirectStandardOutput = True
+			objProcessStartInfo.RedirectStandardError = True
+			objProcessStartInfo.UseShellExecute = False
 
-			objp.StartInfo = objpi
-			objp.Start()
+			objProcess.StartInfo = objProcessStartInfo
+			objProcess.Start()
 
 			' Both outputs are read while the client runs, so it never waits on a full pipe.
-			objStreamReaderStdOutput = objp.StandardOutput
-			objStreamReaderStdError = objp.StandardError
+			objStreamReaderStdOutput = objProcess.StandardOutput
+			objStreamReaderStdError = objProcess.StandardError
 			Dim objStdErrorText As Threading.Tasks.Task(Of String) = objStreamReaderStdError.ReadToEndAsync()
-			objBatchResult = "STD_OUT:" & vbCrLf & objStreamReaderStdOutput.ReadToEnd() & vbCrLf & "STD_ERR:" & vbCrLf & objStdErrorText.Result
+			strBatchResult = "STD_OUT:" & vbCrLf & objStreamReaderStdOutput.ReadToEnd() & vbCrLf & "STD_ERR:" & vbCrLf & objStdErrorText.Result
 			' The client's exit code is not checked. Its output only goes to the log, and success is
 			' decided by the listing below.
-			objp.WaitForExit()
-			File.WriteAllText(strLogPath, objBatchResult)
+			objProcess.WaitForExit()
+			File.WriteAllText(strLogPath, strBatchResult)
 			objStreamReaderStdError.Close()
 			objStreamReaderStdOutput.Close()
-			objp.Close()
+			objProcess.Close()
 
 		Finally
 			' Delete the temp files
