@@ -8,7 +8,7 @@ Public Class Person
     ''' <returns>Integer: the age of the person in whole years</returns>
     ''' --------------------------------------------
     Public Shared Function GetAge(ByVal adtmBirthdate As Date, Optional ByVal adtmAsOf As Date = #1/1/1700#) As Integer
-        Dim lintAge As Integer
+        Dim lintMonths As Integer
         Dim lintYears As Integer
         Dim lintBirthDay As Long
         Dim lintAsOfDay As Long
@@ -23,8 +23,8 @@ Public Class Person
         lintAsOfMonth = DatePart(DateInterval.Month, adtmAsOf)
         ' The month difference ignores the day. Born 20 May 2000 and measured on 10 May 2024, it
         ' gives 288 months, which is 24 years.
-        lintAge = CInt(DateDiff(DateInterval.Month, adtmBirthdate, adtmAsOf))
-        lintYears = CInt(Math.Floor(CDec(lintAge / 12)))
+        lintMonths = CInt(DateDiff(DateInterval.Month, adtmBirthdate, adtmAsOf))
+        lintYears = CInt(Math.Floor(CDec(lintMonths / 12)))
         ' The correction is only needed within the birth month. The example above becomes 23.
         If (lintBirthMonth = lintAsOfMonth AndAlso lintAsOfDay < lintBirthDay) Then lintYears -= 1
 
